@@ -1,0 +1,79 @@
+Imports Melralin.Solutions.swfrmStandardSave
+Imports Melralin.Solutions.swWindowControls
+Partial Public Class PatientCasesEdit
+
+    Inherits Melralin.Solutions.swfrmStandardSave.swfrmStandardSave
+
+    Friend WithEvents pbDetails3 As Melralin.Solutions.swWindowControls.swButton
+    Friend WithEvents pbDetails2 As Melralin.Solutions.swWindowControls.swButton
+    Friend WithEvents SwLabel60 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsThruDt As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents SwLabel4 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents cmbFeeProfiles As Melralin.Solutions.swWindowControls.swComboBox
+    Friend WithEvents txtCopay As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel61 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents gbDetails2 As Melralin.Solutions.swWindowControls.swGroupBox
+    Friend WithEvents txtCopay2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel17 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel19 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsThruDt2 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtClaimNo2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel20 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel42 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpSignatureOnFile2 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents SwLabel45 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtInsured2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents cbReleaseSignature2 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents cbAcceptAssignment2 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents SwLabel62 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsEffectiveDt2 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtGroupName2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel63 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtGroupNo2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel64 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel65 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtPolicy2 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents cmbRelationToIns2 As Melralin.Solutions.swWindowControls.swComboBox
+    Friend WithEvents SwLabel66 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents gbDetails3 As Melralin.Solutions.swWindowControls.swGroupBox
+    Friend WithEvents txtCopay3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel78 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel79 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsThruDt3 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtClaimNo3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel80 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel81 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpSignatureOnFile3 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents SwLabel83 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtInsured3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents cbReleaseSignature3 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents cbAcceptAssignment3 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents SwLabel84 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsEffectiveDt3 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtGroupName3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel85 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtGroupNo3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel86 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel87 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtPolicy3 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents cmbRelationToIns3 As Melralin.Solutions.swWindowControls.swComboBox
+    Friend WithEvents SwLabel88 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents gbDetails4 As Melralin.Solutions.swWindowControls.swGroupBox
+    Friend WithEvents txtCopay4 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel67 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel68 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsThruDt4 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtClaimNo4 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel69 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents SwLabel70 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpSignatureOnFile4 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents SwLabel72 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtInsured4 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents cbReleaseSignature4 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents cbAcceptAssignment4 As Melralin.Solutions.swWindowControls.swCheckBox
+    Friend WithEvents SwLabel73 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents dtpInsEffectiveDt4 As Melralin.Solutions.swWindowControls.swDateTimePicker
+    Friend WithEvents txtGroupName4 As Melralin.Solutions.swWindowControls.swTextBox
+    Friend WithEvents SwLabel74 As Melralin.Solutions.swWindowControls.swLabel
+    Friend WithEvents txtGroupNo4 As Melralin.Solutions.swWindowControls.swTextBox
+End Class
