@@ -12,11 +12,13 @@ Partial Public Class PatientFeeHistory
 
 #Region " Windows Form Designer generated code "
 
+#If False Then ' declared once, in PatientFeeHistory.vb
     ''' <summary>
     ''' The caller supplies the Result buffer; ReverseTransaction sizes it at 2000 characters.
     ''' </summary>
     <System.Runtime.InteropServices.DllImport("XCClient.dll")> Public Shared Sub XC_eXpressLink(ByVal hHandle As IntPtr, ByVal Parameters As String, ByVal Result As System.Text.StringBuilder)
     End Sub
+#End If
 
 #End Region
 

@@ -353,7 +353,7 @@ Partial Public Class PatientPayment
         End If
 
 
-        UpdateNonStandardMembershipVisitsLeft()
+        Me.UpdateNonStandardMembershipVisitsLeft()
 
         If _AppointmentId > 0 Then
             sql = "update appointments set payment_id = " & key.ToString & " where appointment_id = " & _AppointmentId.ToString
