@@ -51,10 +51,8 @@ Public Class AlertViewer
         Dim found As Boolean
         If _AlertType = 1 Then
             If _AlertId < 0 Then
-                ' A negative id selects a case alert and is stored back as positive, so -7 reads
-                ' case_alerts row 7.
-                _AlertId = _AlertId * -1
-                sSQL = "select alert_type_id, description, message_text, occurs from case_alerts where alert_id = " & _AlertId.ToString
+                ' A negative id selects a case alert, so -7 reads case_alerts row 7.
+                sSQL = "select alert_type_id, description, message_text, occurs from case_alerts where alert_id = " & (-_AlertId).ToString
             Else
                 sSQL = "select alert_type_id, description, message_text, occurs from patient_alerts where patient_id = " & _PatientId.ToString & " and alert_id = " & _AlertId.ToString
             End If
@@ -123,8 +121,8 @@ Public Class AlertViewer
     Private Sub AlertViewer_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim sSQL As String = ""
         If _AlertType = 1 Then
-            ' Only "Turn Alert OFF" writes anything; leaving it on changes nothing.
-            If rbOff.Checked Then
+            ' Only "Turn Alert OFF" on a patient alert writes anything; a case alert has no status.
+            If rbOff.Checked And _AlertId > 0 Then
                 sSQL = "update patient_alerts set status = 'InActive' where patient_id = " & _PatientId.ToString & " and alert_id = " & _AlertId.ToString
             End If
         Else

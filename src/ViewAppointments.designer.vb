@@ -200,12 +200,11 @@ Partial Class ViewAppointments
         'pbLinkVisit
         '
         Me.pbLinkVisit.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.pbLinkVisit.Location = New System.Drawing.Point(8, 399)
+        Me.pbLinkVisit.Location = New System.Drawing.Point(8, 436)
         Me.pbLinkVisit.Name = "pbLinkVisit"
         Me.pbLinkVisit.Size = New System.Drawing.Size(66, 64)
         Me.pbLinkVisit.TabIndex = 6
         Me.pbLinkVisit.Text = "Link Visit"
-        Me.pbLinkVisit.Visible = False
         Me.pbLinkVisit.ZControlId = 0
         '
         'cbSelectAll

@@ -50,13 +50,13 @@ Namespace Global.SchedulerGlobals
                 If oScheduler Is Nothing Then
                     oScheduler = New C1.Win.C1Schedule.C1Schedule
                     Dim ds As Sched.DataStorage = oScheduler.DataStorage
-                    For Each aRow As Object() In ReadRows(gDBConnection1, "SELECT visit_type_id, description FROM visit_type")
+                    For Each aRow As Object() In ReadRows(gDBConnection2, "SELECT visit_type_id, description FROM visit_type")
                         ds.LabelStorage.Labels.Add(New Sched.Label With {.Id = intNullToEmpty(aRow(0)), .Text = sNullToEmpty(aRow(1))})
                     Next
-                    For Each aRow As Object() In ReadRows(gDBConnection1, "SELECT provider_id, first_name, last_name FROM providers")
+                    For Each aRow As Object() In ReadRows(gDBConnection2, "SELECT provider_id, first_name, last_name FROM providers")
                         ds.ContactStorage.Contacts.Add(New Sched.Contact With {.Id = intNullToEmpty(aRow(0)), .Text = sNullToEmpty(aRow(1)) & " " & sNullToEmpty(aRow(2))})
                     Next
-                    For Each aRow As Object() In ReadRows(gDBConnection1, "SELECT service_type_id, description FROM service_type")
+                    For Each aRow As Object() In ReadRows(gDBConnection2, "SELECT service_type_id, description FROM service_type")
                         ds.CategoryStorage.Categories.Add(New Sched.Category With {.Id = intNullToEmpty(aRow(0)), .Text = sNullToEmpty(aRow(1))})
                     Next
                 End If
@@ -69,7 +69,7 @@ Namespace Global.SchedulerGlobals
             Get
                 If aSyncProviders Is Nothing Then
                     aSyncProviders = New List(Of SyncProvider)
-                    For Each aRow As Object() In ReadRows(gDBConnection1, "SELECT provider_id, sync_email, calendar_sync FROM providers WHERE sync_email IS NOT NULL")
+                    For Each aRow As Object() In ReadRows(gDBConnection2, "SELECT provider_id, sync_email, calendar_sync FROM providers WHERE sync_email IS NOT NULL")
                         aSyncProviders.Add(New SyncProvider With {.ProviderId = intNullToEmpty(aRow(0)), .Email = sNullToEmpty(aRow(1)), .bCanSync = sNullToEmpty(aRow(2)) = "Y"})
                     Next
                 End If
