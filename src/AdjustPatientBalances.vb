@@ -70,6 +70,7 @@ Partial Public Class AdjustPatientBalances
         ' Put any code that needs to be run after the form data has been saved
 
         SaveData()
+        RaiseEvent Populate()
         Return False
     End Function
 

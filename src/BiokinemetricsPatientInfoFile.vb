@@ -198,7 +198,7 @@ Public Class BiokinemetricsPatientInfoFile
 
 	Public Sub ImportXray(Optional ByVal autoImport As Boolean = False)
 
-		If biokinemetricsExportPath <> Nothing And biokinemetricsImageTypeId <> Nothing Then
+		If biokinemetricsImportPath <> Nothing And biokinemetricsImageTypeId <> Nothing Then
 
 			CreateSubFolders()
 

@@ -156,7 +156,7 @@ Partial Public Class PatientFeeHistory
             Return False
         End If
     End Function
-    Private Sub pbViewDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbViewDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbViewDetails.Click
         Dim PaymentId As String
         Dim CaseId As String
         Dim FeeProfileId As String
@@ -188,7 +188,7 @@ Partial Public Class PatientFeeHistory
 
     End Sub
 
-    Private Sub pbNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbNew.Click
 
 
         Dim iCaseId As Integer = 0
@@ -207,7 +207,7 @@ Partial Public Class PatientFeeHistory
         rf.Show()
     End Sub
 
-    Private Sub cbUseDates_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbUseDates_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbUseDates.CheckedChanged
         ' Changes raised before loading finishes are ignored, which keeps the pickers' enabled
         ' state untouched during setup.
         If bLoadComplete = False Then
@@ -222,7 +222,7 @@ Partial Public Class PatientFeeHistory
         End If
     End Sub
 
-    Private Sub pbRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbRefresh.Click
         Populate()
     End Sub
     Private Sub SwButtonGeneric1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -232,7 +232,7 @@ Partial Public Class PatientFeeHistory
 
     End Sub
 
-    Private Sub pbViewAppointments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbViewAppointments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbViewAppointments.Click
         Dim rf As New ViewAppointments(_PatientId)
         CenterWindowInTab(rf)
         rf.Show()
@@ -242,7 +242,7 @@ Partial Public Class PatientFeeHistory
         CreateChiroWriteCheckin(_PatientId, 0, 2, 1, 20, 1, "In", Nothing, Nothing)
     End Sub
 
-    Private Sub pbPrintHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub pbPrintHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbPrintHistory.Click
         Dim rv As ReportViewer
         If MessageBox.Show("This report will print the currently listed items. Would you like to continue?", "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
@@ -269,7 +269,7 @@ Partial Public Class PatientFeeHistory
         End If
     End Sub
 
-    Private Sub pbPrintAllReceipt_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub pbPrintAllReceipt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbPrintAllReceipt.Click
         Dim rv As ReportViewer
 
         If fgFeeHistory(fgFeeHistory.Row, "FeeProfileId") = -1 Then
@@ -307,7 +307,7 @@ Partial Public Class PatientFeeHistory
     End Sub
 
 
-    Private Sub miEditTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miEditTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miEditTransaction.Click
 
         If fgFeeHistory.Row <= 0 Then
             MessageBox.Show("Please select a row before trying to Edit a transaction.")

@@ -23,7 +23,7 @@ Partial Public Class PatientFeeHistory
 #End Region
 
 
-    Private Sub miReverseTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miReverseTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miReverseTransaction.Click
         Dim rRow As C1.Win.C1FlexGrid.Row
         Dim input As String = ""
         Dim PaymentId As String
@@ -136,7 +136,7 @@ Partial Public Class PatientFeeHistory
                                 ' positive units.
                                 If (IsNumeric(rRow("units"))) Then
                                     If rRow("codeId") > 0 And rRow("units") > 0 Then
-                                        Call IncreaseItemQty(rRow("codeId"), rRow("units"))
+                                        Call ReturnWindow.IncreaseItemQty(rRow("codeId"), rRow("units"))
                                     End If
                                 End If
                             End If
@@ -303,7 +303,7 @@ Partial Public Class PatientFeeHistory
 
     End Function
 
-    Private Sub cbIncludeReversed_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbIncludeReversed_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbIncludeReversed.CheckedChanged
 
 
         Call Populate()
@@ -329,7 +329,7 @@ Partial Public Class PatientFeeHistory
 
     End Sub
 
-    Private Sub miReturnItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub miReturnItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miReturnItem.Click
         ' Claim-generated payments cannot have items returned.
         If fgFeeHistory.Item(fgFeeHistory.Row, "ClaimGenerated") = "Y" Then
             MessageBox.Show("This transaction has already been generated to a claim and cannot be returned.  You must remove the claim to return items in this transaction.")
@@ -348,7 +348,7 @@ Partial Public Class PatientFeeHistory
     ''' Changes are ignored until bLoadComplete, so filling the combo during load does not trigger
     ''' refreshes. aCaseId must stay index-aligned with the combo items.
     ''' </summary>
-    Private Sub cmbCases_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbCases_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCases.SelectedIndexChanged
         If bLoadComplete Then
             If cmbCases.Text <> "" Then
                 _CaseId = aCaseId.Item(cmbCases.SelectedIndex)

@@ -81,7 +81,7 @@ Partial Public Class PatientFeeHistory
 
     End Sub
 
-    Private Sub fgFeeHistory_BeforeMouseDown(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.BeforeMouseDownEventArgs)
+    Private Sub fgFeeHistory_BeforeMouseDown(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.BeforeMouseDownEventArgs) Handles fgFeeHistory.BeforeMouseDown
 
         ' Row 0 is the header, and a negative row means nothing is selected. Both leave the
         ' current menu as it is.
@@ -161,7 +161,7 @@ Partial Public Class PatientFeeHistory
     ''' Guards run in order: a row must be selected, it must not be reversed, and it must not
     ''' already be on a claim.
     ''' </summary>
-    Private Sub miDiagnosisPointing_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub miDiagnosisPointing_Click(sender As System.Object, e As System.EventArgs) Handles miDiagnosisPointing.Click
 
         If Me.fgFeeHistory.Row <= 0 Then
             MessageBox.Show("Please select a row before trying to perform diagnosis pointing.")
@@ -335,7 +335,7 @@ Partial Public Class PatientFeeHistory
     End Sub
 
 
-    Private Sub cbReverseOrder_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbReverseOrder_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbReverseOrder.CheckedChanged
         ' Repopulating the grid applies the new order.
         Call Populate()
     End Sub

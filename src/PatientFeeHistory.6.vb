@@ -49,7 +49,6 @@ Partial Class PatientFeeHistory
 
 		Do While drSql.Read
 			CalculateCurrentBalance(_PatientId, Balance, PastDueDt)
-			iDays = 0
 
 			' One grid row per reader row, with columns 0 to 9 in the order the grid is passed to
 			' the viewer.
@@ -161,22 +160,22 @@ Partial Class PatientFeeHistory
 	End Sub
 
 
-	Private Sub miCreatePastDueNotice_Click(sender As Object, e As EventArgs)
+	Private Sub miCreatePastDueNotice_Click(sender As Object, e As EventArgs) Handles miCreatePastDueNotice.Click
 		CreatePastDueNotices()
 	End Sub
 
-	Private Sub miCreatePastDueStatement_Click(sender As Object, e As EventArgs)
+	Private Sub miCreatePastDueStatement_Click(sender As Object, e As EventArgs) Handles miCreatePastDueStatement.Click
 		CreatePastDueStatements()
 	End Sub
 
-	Private Sub pbCreatePastDueStatment_MouseClick(sender As Object, e As MouseEventArgs)
+	Private Sub pbCreatePastDueStatment_MouseClick(sender As Object, e As MouseEventArgs) Handles pbCreatePastDueStatment.MouseClick
 		' Only a left click opens the menu, at the click point.
 		If e.Button = Windows.Forms.MouseButtons.Left Then
 			Me.ContextMenu2.Show(pbCreatePastDueStatment, e.Location)
 		End If
 	End Sub
 
-	Private Sub miDeleteAdjustment_Click(sender As Object, e As EventArgs) 
+	Private Sub miDeleteAdjustment_Click(sender As Object, e As EventArgs) Handles miDeleteAdjustment.Click
 
 		Dim sSql As String
 

@@ -606,7 +606,7 @@ Public Class PatientForms
         Me.viewer.scroll(0, -45)
     End Sub
 
-    Private Sub btnSign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
         Me.pnlOnScreenSignature.Visible = True
 
         If gRunningOnTabletPC = True Then

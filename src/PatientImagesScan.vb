@@ -384,10 +384,10 @@ Partial Public Class PatientImagesScan
             LogErrorToFile("**** Before check file exists ****")
         End If
         ' The file's existence is the only test of success: if no page was saved, nothing is
-        ' previewed or recorded. Process.Start opens the file in the viewer associated with its
+        ' previewed or recorded. OpenWithViewer opens the file in the viewer associated with its
         ' extension.
         If System.IO.File.Exists(FileName) Then
-            System.Diagnostics.Process.Start(FileName)
+            OpenWithViewer(FileName)
             If MessageBox.Show("Do you wish to save the scanned image?", "Scan Validation", MessageBoxButtons.YesNo, MessageBoxIcon.QUESTION, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 SaveScanToDB(FileName)
                 ' Populate is raised only after the user keeps the scan. SaveScanToDB shows its
@@ -565,7 +565,7 @@ Partial Public Class PatientImagesScan
         End Try
 
         If System.IO.File.Exists(FileName) Then
-            System.Diagnostics.Process.Start(FileName)
+            OpenWithViewer(FileName)
             If MessageBox.Show("Do you wish to save the scanned image?", "Scan Validation", MessageBoxButtons.YesNo, MessageBoxIcon.QUESTION, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 SaveScanToDB(FileName)
                 RaiseEvent Populate()
@@ -794,7 +794,7 @@ Partial Public Class PatientImagesScan
             LogErrorToFile("**** Before check file exists ****")
         End If
         If System.IO.File.Exists(FileName) Then
-            System.Diagnostics.Process.Start(FileName)
+            OpenWithViewer(FileName)
             If MessageBox.Show("Do you wish to save the scanned image?", "Scan Validation", MessageBoxButtons.YesNo, MessageBoxIcon.QUESTION, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 SaveScanToDB(FileName)
                 RaiseEvent Populate()
@@ -1015,7 +1015,7 @@ Partial Public Class PatientImagesScan
             LogErrorToFile("**** Before check file exists ****")
         End If
         If System.IO.File.Exists(FileName) Then
-            System.Diagnostics.Process.Start(FileName)
+            OpenWithViewer(FileName)
             If MessageBox.Show("Do you wish to save the scanned image?", "Scan Validation", MessageBoxButtons.YesNo, MessageBoxIcon.QUESTION, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 SaveScanToDB(FileName)
                 RaiseEvent Populate()

@@ -238,7 +238,7 @@ Partial Public Class PatientPayment
 
                     If PatDeductibleAmt > 0 And lInsuranceId > 0 Then
                         PaymentDetailId = 0
-                        sql = "select cast(scope_identity() as int)"
+                        sql = "select cast(@@identity as int)"
                         dr = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql)
                         If dr.Read Then
                             PaymentDetailId = intNullToEmpty(dr(0))
@@ -258,7 +258,7 @@ Partial Public Class PatientPayment
 
                     If bRefundTransaction Then
                         PaymentDetailId = 0
-                        sql = "select cast(scope_identity() as int)"
+                        sql = "select cast(@@identity as int)"
                         dr = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql)
                         If dr.Read Then
                             PaymentDetailId = intNullToEmpty(dr(0))
@@ -316,7 +316,7 @@ Partial Public Class PatientPayment
                     End If
                     dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sql)
 
-                    sql = "select cast(scope_identity() as int)"
+                    sql = "select cast(@@identity as int)"
                     dr = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql)
                     If dr.Read Then
                         PaymentDetailId = intNullToEmpty(dr(0))

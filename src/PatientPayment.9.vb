@@ -414,7 +414,7 @@ Partial Public Class PatientPayment
         LoadPatientDetails(2)
         ' CaseId is read by the cases combo index, so LoadPatientDetails must fill both before
         ' this line.
-        _CaseId = CaseId(cmbCases.SelectedIndex)
+        _CaseId = If(cmbCases.SelectedIndex >= 0, CaseId(cmbCases.SelectedIndex), 0)
     End Sub
 
 #End Region

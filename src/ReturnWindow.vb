@@ -80,6 +80,7 @@ Public Class ReturnWindow
         bManualSave = True
         DisableSaveButton()
         PopulateWindow()
+        GetXChargeAccount()
     End Sub
 
     Public Overrides Function LoadComplete(ByVal bnew As Boolean) As Boolean
@@ -1091,7 +1092,7 @@ Public Class ReturnWindow
     ''' <summary>
     ''' Adds units to the stock quantity. PopulateWindow already excludes zero-unit lines.
     ''' </summary>
-    Private Sub IncreaseItemQty(ByVal cptCodeId As Integer, ByVal units As Integer)
+    Friend Shared Sub IncreaseItemQty(ByVal cptCodeId As Integer, ByVal units As Integer)
         Dim sqlCmd As String = "UPDATE cpt_codes SET quantity = quantity + " & units.ToString & " WHERE cpt_code_id = " & cptCodeId.ToString
         dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sqlCmd)
 

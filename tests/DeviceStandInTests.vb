@@ -26,15 +26,18 @@ Public Class DeviceStandInTests
 
     <Fact>
     Public Sub ScanIsSavedAsAPatientImage()
+        Dim aOpened() As String
         Using f As New PatientImagesScan(nPatientId)
             f.Show()
             Dim cmb As ComboBox = CType(Find(f, "cmbImageTypeId"), ComboBox)
             cmb.SelectedIndex = cmb.FindStringExact("Document")
             Find(f, "txtDescription").Text = "Stand-in scan"
-            Assert.Equal({"Scan Validation: Do you wish to save the scanned image?"}, Answering(Sub() CType(Find(f, "pbStartScan"), Button).PerformClick()))
+            aOpened = FakeViewer.Opened(Sub() Assert.Equal({"Scan Validation: Do you wish to save the scanned image?"}, Answering(Sub() CType(Find(f, "pbStartScan"), Button).PerformClick())))
         End Using
         Dim sPath As String = CStr(ReadValue("SELECT image_path FROM patient_images WHERE patient_id = @p0 AND image_type_id = 1 AND description = 'Stand-in scan'", nPatientId))
         Assert.Equal(1, PdfReader.Open(sPath, PdfDocumentOpenMode.Import).PageCount)
+        ' the scan was shown in the desktop's viewer before the question
+        Assert.Equal({sPath.Replace("\", "/")}, aOpened)
     End Sub
 
     <Fact>
@@ -107,15 +110,15 @@ Public Class DeviceStandInTests
     End Sub
 
     ' runs a job and answers its modal dialogs: each message box (caption: text) is recorded and
-    ' answered Yes, each card message recorded and answered with its second option
-    Private Shared Function Answering(ByVal job As Action) As List(Of String)
+    ' answered (Yes unless told), each card message recorded and answered with its second option
+    Friend Shared Function Answering(ByVal job As Action, Optional ByVal answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim aShown As New List(Of String)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToList
                                    If dlg.GetType.Name = "MessageBoxForm" Then
                                        aShown.Add(dlg.Text & ": " & CStr(dlg.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)))
-                                       dlg.DialogResult = DialogResult.Yes
+                                       dlg.DialogResult = answer
                                    ElseIf TypeOf dlg Is TransactionMessage Then
                                        aShown.Add(dlg.Controls.Find("lbMessage", True)(0).Text)
                                        CType(dlg.Controls.Find("pbButtonB", True)(0), Button).PerformClick()
@@ -132,7 +135,7 @@ Public Class DeviceStandInTests
     End Function
 
     ' a stroke drawn with the mouse (left button down, moves, up)
-    Private Shared Sub Draw(ByVal c As Control, ByVal ParamArray aPoints() As Point)
+    Friend Shared Sub Draw(ByVal c As Control, ByVal ParamArray aPoints() As Point)
         For i As Integer = 0 To aPoints.Length - 1
             Dim sEvent As String = If(i = 0, "OnMouseDown", "OnMouseMove")
             GetType(Control).GetMethod(sEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, aPoints(i).X, aPoints(i).Y, 0)})
@@ -145,7 +148,7 @@ Public Class DeviceStandInTests
     End Sub
 
     ' a consent form with the text field patient_name and the signature field patient_sig
-    Private Shared Sub MakeForm(ByVal sDir As String, ByVal sFile As String)
+    Friend Shared Sub MakeForm(ByVal sDir As String, ByVal sFile As String)
         Dim doc As New PdfDocument
         Dim page As PdfPage = doc.AddPage()
         Dim aFields As New PdfArray(doc)
@@ -168,15 +171,15 @@ Public Class DeviceStandInTests
         doc.Save(Path.Combine(sDir, sFile))
     End Sub
 
-    Private Shared Function Find(ByVal f As Form, ByVal sName As String) As Control
+    Friend Shared Function Find(ByVal f As Form, ByVal sName As String) As Control
         Return f.Controls.Find(sName, True)(0)
     End Function
 
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray aValues() As Object)
+    Friend Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray aValues() As Object)
         dbHelper.ExecuteNonQuery(swglobals.gDBConnection1, CommandType.Text, sSQL, aValues.Select(Function(v, i) New SqlParameter("@p" & i, v)).ToArray)
     End Sub
 
-    Private Shared Function ReadValue(ByVal sSQL As String, ByVal ParamArray aValues() As Object) As Object
+    Friend Shared Function ReadValue(ByVal sSQL As String, ByVal ParamArray aValues() As Object) As Object
         Dim oValue As Object = Nothing
         Dim dr As SqlDataReader = dbHelper.ExecuteReader(swglobals.gDBConnection1, CommandType.Text, sSQL, aValues.Select(Function(v, i) New SqlParameter("@p" & i, v)).ToArray)
         If dr.Read Then oValue = dr(0)

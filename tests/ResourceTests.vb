@@ -67,7 +67,7 @@ Public Class ResourceTests
             Case "PatientCalendar" : Return New PatientCalendar(New DateTime() {Date.Today}, 0, 0)
             Case "PatientCasesEdit" : Return New PatientCasesEdit(0, 0)
             Case "PatientEdit" : Return New PatientEdit(0, "")
-            Case "PatientFeeHistory" : Return New PatientFeeHistory()
+            Case "PatientFeeHistory" : Return New PatientFeeHistory(0)
             Case "PatientForms" : Return New PatientForms(0)
             Case "PatientPayment" : Return New PatientPayment(0, 0, 0, 0, 0, False, False)
             Case "PatientProcedureSignatures"
