@@ -317,7 +317,7 @@ Public Class CaseTests
         Dim nPatient As Integer = NewPatient()
         Dim nPayment As Integer = GetKey("patient_payment", "payment_id")
         Exec("INSERT INTO patient_payment (payment_id, patient_id, case_id, payment_dt) VALUES (@p0, @p1, 1, @p2)", nPayment, nPatient, Today)
-        Exec("INSERT INTO patient_payment_detail (payment_id, detail_id, cpt_code_id, description, amt, total_amt) VALUES (@p0, 1, 0, 'Cash', 20, 20)", nPayment)
+        Exec("INSERT INTO patient_payment_detail (payment_id, cpt_code_id, description, amt, total_amt) VALUES (@p0, 0, 'Cash', 20, 20)", nPayment)
         Dim f As PatientCasesEdit = Open(nPatient, 1)
         Dim rv As SchedulerShared.ReportViewer = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrintCase"))
         Dim sText As String = rv.Controls.OfType(Of TextBox).Single.Text

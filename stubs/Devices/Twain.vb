@@ -212,6 +212,7 @@ Namespace Vintasoft.Twain
         End Sub
 
         Public Sub Save(ByVal sFile As String)
+            Dim fmt As Imaging.ImageFormat
             Select Case Path.GetExtension(sFile).ToLower()
                 Case ".pdf"
                     Dim doc As PdfDocument = If(oOwner.PdfMultiPage AndAlso File.Exists(sFile), PdfReader.Open(New MemoryStream(File.ReadAllBytes(sFile)), PdfDocumentOpenMode.Modify), New PdfDocument)
@@ -226,15 +227,16 @@ Namespace Vintasoft.Twain
                         End Using
                     End Using
                     doc.Save(sFile)
-                Case ".jpg", ".jpeg"
-                    oBitmap.Save(sFile, Imaging.ImageFormat.Jpeg)
-                Case ".tif", ".tiff"
-                    oBitmap.Save(sFile, Imaging.ImageFormat.Tiff)
-                Case ".bmp"
-                    oBitmap.Save(sFile, Imaging.ImageFormat.Bmp)
-                Case Else
-                    oBitmap.Save(sFile, Imaging.ImageFormat.Png)
+                    Return
+                Case ".jpg", ".jpeg" : fmt = Imaging.ImageFormat.Jpeg
+                Case ".tif", ".tiff" : fmt = Imaging.ImageFormat.Tiff
+                Case ".bmp" : fmt = Imaging.ImageFormat.Bmp
+                Case Else : fmt = Imaging.ImageFormat.Png
             End Select
+            ' through a stream: libgdiplus opens a named file itself, without MONO_IOMAP
+            Using fs As New FileStream(sFile, FileMode.Create)
+                oBitmap.Save(fs, fmt)
+            End Using
         End Sub
     End Class
 

@@ -51,6 +51,16 @@ Namespace Global.melralin.solutions.swWindowControls
             DataSource = _list
         End Sub
 
+        ''' <summary>Empty text clears a drop-down list's choice, as on Windows (Mono's ComboBox keeps it).</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                If DropDownStyle = ComboBoxStyle.DropDownList AndAlso String.IsNullOrEmpty(value) Then ClearChoice() Else MyBase.Text = value
+            End Set
+        End Property
+
         Public Sub AddItem(ByVal nValue As Integer, ByVal sText As String)
             If _list Is Nothing Then
                 Items.Add(sText)
@@ -63,15 +73,21 @@ Namespace Global.melralin.solutions.swWindowControls
             Return BoundColumn(ZColumnName, ZTableName, sFormTable)
         End Function
 
+        ''' <summary>No item chosen. Set twice: Mono's bound combo snaps from a later item back to item 0 the first time.</summary>
+        Private Sub ClearChoice()
+            SelectedIndex = -1
+            SelectedIndex = -1
+        End Sub
+
         Private Sub ZShow(ByVal v As Object) Implements IswBound.ZShow
             If v Is Nothing OrElse IsDBNull(v) Then
-                SelectedIndex = -1
+                ClearChoice()
                 If DropDownStyle <> ComboBoxStyle.DropDownList Then Text = ""
             ElseIf ByValue() AndAlso _list IsNot Nothing Then
                 SelectedValue = ToColumn(v, _list.Columns(0).DataType)
             Else
                 Dim i As Integer = FindStringExact(v.ToString)
-                If i >= 0 Then SelectedIndex = i Else If DropDownStyle = ComboBoxStyle.DropDownList Then SelectedIndex = -1 Else Text = v.ToString
+                If i >= 0 Then SelectedIndex = i Else If DropDownStyle = ComboBoxStyle.DropDownList Then ClearChoice() Else Text = v.ToString
             End If
         End Sub
 
