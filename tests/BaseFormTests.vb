@@ -54,6 +54,20 @@ Public Class BaseFormTests
     End Sub
 
     <Fact>
+    Public Sub SecondSaveWritesAFieldChangedBack()
+        TestDatabase.Connect()
+        Dim nId As Integer = AddGuarantor("First")
+        Using frm As New GuarantorsEdit(nId)
+            frm.Show()
+            Find(frm, "txtLastName").Text = "Second"
+            Assert.True(frm.SaveForm())
+            Find(frm, "txtLastName").Text = "First"
+            Assert.True(frm.SaveForm())
+        End Using
+        Assert.Equal("First", ReadValue("SELECT last_name FROM guarantor WHERE guarantor_id = @id", New SqlParameter("@id", nId)))
+    End Sub
+
+    <Fact>
     Public Sub NewRowGetsItsKey()
         TestDatabase.Connect()
         Using frm As New GuarantorsEdit(0)

@@ -95,11 +95,20 @@ Public Class MainWindow
     Private Sub OpenImage()
         Dim row() As Object = PickRow("Images", "SELECT image_id, image_dt, description, image_path FROM patient_images WHERE patient_id = @patient_id ORDER BY image_id")
         If row Is Nothing Then Return
-        If Not IO.File.Exists(sNullToEmpty(row(3))) Then
-            MessageBox.Show("The image file " & sNullToEmpty(row(3)) & " was not found.", "Images")
+        Dim sPath As String = sNullToEmpty(row(3))
+        If Not IO.File.Exists(sPath) Then
+            MessageBox.Show("The image file " & sPath & " was not found.", "Images")
             Return
         End If
-        ShowChild(New PatientImagesMockup(gnCurrentPatientId, intNullToEmpty(row(0)), Image.FromFile(sNullToEmpty(row(3))), "", gnCurrentVisitId))
+        ' a scanned or signed PDF goes to the viewer; a picture is read through a stream (libgdiplus ignores MONO_IOMAP)
+        If IO.Path.GetExtension(sPath).ToLower = ".pdf" Then
+            PatientImagesScan.OpenWithViewer(sPath)
+            Return
+        End If
+        ' with no current visit, the narrative is the patient's latest visit's
+        Dim nVisitId As Integer = gnCurrentVisitId
+        If nVisitId = 0 Then nVisitId = intNullToEmpty(ReadValue(gDBConnection1, "SELECT MAX(visit_id) FROM visits WHERE patient_id = @patient_id", Prm("@patient_id", gnCurrentPatientId)))
+        ShowChild(New PatientImagesMockup(gnCurrentPatientId, intNullToEmpty(row(0)), Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(sPath))), "", nVisitId))
     End Sub
 
     Private Sub OpenForms()

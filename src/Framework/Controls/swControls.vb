@@ -19,8 +19,14 @@ Namespace Global.melralin.solutions.swWindowControls
         Inherits System.Windows.Forms.GroupBox
     End Class
 
+    ''' <summary>Tab control; owner-drawn tabs show their page's text.</summary>
     Public Class swTabControl
         Inherits System.Windows.Forms.TabControl
+
+        Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
+            TextRenderer.DrawText(e.Graphics, TabPages(e.Index).Text, Font, e.Bounds, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            MyBase.OnDrawItem(e)
+        End Sub
     End Class
 
     Public Class swPanel

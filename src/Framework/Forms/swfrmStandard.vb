@@ -27,6 +27,8 @@ Namespace Global.melralin.solutions.swfrmStandard
             myDataset = New System.Data.DataSet("myDataset")
             pnlStandard.SuspendLayout()
             SuspendLayout()
+            ' the font the windows were laid out in (AutoScaleDimensions 9x18)
+            Font = New Font("Microsoft Sans Serif", 11.25!)
             swButtonClose.Location = New Point(8, 8)
             swButtonClose.Name = "swButtonClose"
             swButtonClose.Size = New Size(64, 64)

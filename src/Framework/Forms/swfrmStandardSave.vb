@@ -203,7 +203,12 @@ Namespace Global.melralin.solutions.swfrmStandardSave
             If tbl IsNot Nothing AndAlso Not bManualSave Then WriteRow()
             SaveComplete()
             bNew = False
-            Return aErrors.Count = 0
+            If aErrors.Count > 0 Then Return False
+            ' what is saved now is what a later save compares with
+            For Each c As Control In aBound
+                hShown(c) = CType(c, IswBound).ZState
+            Next
+            Return True
         End Function
 
         Private Function ReadControls() As Boolean
