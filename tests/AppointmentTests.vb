@@ -1,46 +1,16 @@
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports melralin.solutions.chirowrite.patient
 Imports melralin.solutions.globals.swglobals
-Imports melralin.solutions.swdbhelper
 
 ' The appointment list (ViewAppointments) and the windows it opens, the visit calendar and the alert
 ' viewer, on the SQL Server stand-in.
 Public Class AppointmentTests
-    Implements IDisposable
-
-    Private ReadOnly aBefore As List(Of Form) = OpenForms()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Answer(DialogResult.Yes, Sub() OpenForms().Except(aBefore).ToList.ForEach(Sub(f) f.Close()))
-    End Sub
+    Inherits FormTests
 
 #Region "Helpers"
-    Private Shared Function OpenForms() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).ToList
-    End Function
-
-    Private Shared Function Params(ByVal a() As Object) As SqlParameter()
-        Return a.Select(Function(v, i) New SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray
-    End Function
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray a() As Object)
-        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL, Params(a))
-    End Sub
-
-    Private Shared Function Value(ByVal sSQL As String, ByVal ParamArray a() As Object) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sSQL, Params(a))
-        Dim o As Object = Nothing
-        If dr.Read Then o = dr(0)
-        dr.Close()
-        Return o
-    End Function
-
     ' a patient with cases 1 "Back" and 2 "Neck"
     Private Shared Function NewPatient() As Integer
-        TestDatabase.Connect()
-        Dim n As Integer = GetKey("patient", "patient_id")
-        Exec("INSERT INTO patient (patient_id, first_name, last_name) VALUES (@p0, 'Ann', 'Appt')", n)
+        Dim n As Integer = TestHelpers.NewPatient("Ann", "Appt")
         Exec("INSERT INTO cases (patient_id, case_id, case_description) VALUES (@p0, 1, 'Back'), (@p0, 2, 'Neck')", n)
         Return n
     End Function
@@ -59,51 +29,12 @@ Public Class AppointmentTests
         Return n
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
-    End Function
-
     Private Shared Function Grid(ByVal f As Form) As C1FlexGrid
         Return Ctl(Of C1FlexGrid)(f, "fgAppointmentList")
     End Function
 
     Private Shared Function RowOf(ByVal g As C1FlexGrid, ByVal nId As Integer) As Integer
         Return g.Rows.Cast(Of Row).First(Function(r) r.Index > 0 AndAlso intNullToEmpty(r(0)) = nId).Index
-    End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal sName As String)
-        Ctl(Of Button)(f, sName).PerformClick()
-    End Sub
-
-    Private Shared Function Show(Of T As Form)(ByVal f As T) As T
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ' runs act, answering every message box it shows with res; returns their texts
-    Private Shared Function Answer(ByVal res As DialogResult, ByVal act As Action) As List(Of String)
-        Dim aTexts As New List(Of String)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In OpenForms().Where(Function(o) o.GetType.Name = "MessageBoxForm" AndAlso o.DialogResult = DialogResult.None)
-                                       Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       aTexts.Add(If(fi Is Nothing, "", sNullToEmpty(fi.GetValue(f))))
-                                       f.DialogResult = res
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        Return aTexts
-    End Function
-
-    ' the window of type T that act opens
-    Private Shared Function Opened(Of T As Form)(ByVal act As Action) As T
-        Dim aOld As List(Of Form) = OpenForms()
-        act()
-        Application.DoEvents()
-        Return OpenForms().Except(aOld).OfType(Of T).Single
     End Function
 #End Region
 
@@ -144,7 +75,7 @@ Public Class AppointmentTests
         Dim bSync As Boolean = gEnableGoogleSync
         gEnableGoogleSync = True
         Try
-            Assert.Equal(2, Answer(DialogResult.Yes, Sub() Press(f, "pbRemove")).Count)
+            Assert.Equal(2, Answering(Sub() Press(f, "pbRemove")).Count)
         Finally
             gEnableGoogleSync = bSync
         End Try
@@ -162,7 +93,7 @@ Public Class AppointmentTests
         Dim nAppt As Integer = NewAppt(nPatient, 1, Today.AddDays(2).AddHours(9), 3)
         Dim f As ViewAppointments = Show(New ViewAppointments(nPatient))
         Grid(f)(RowOf(Grid(f), nAppt), "cb") = True
-        Dim aTexts As List(Of String) = Answer(DialogResult.Yes, Sub() Press(f, "pbRemove"))
+        Dim aTexts As List(Of String) = Answering(Sub() Press(f, "pbRemove"))
         Assert.Contains("have a status", aTexts.Single)
         Assert.NotNull(Value("SELECT appointment_id FROM appointments WHERE appointment_id = @p0", nAppt))
     End Sub
@@ -173,7 +104,7 @@ Public Class AppointmentTests
         NewAppt(nPatient, 1, Today.AddDays(4).AddHours(11))
         Dim f As ViewAppointments = Show(New ViewAppointments(nPatient))
         Dim rv As SchedulerShared.ReportViewer = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrint"))
-        Dim sText As String = rv.Controls.OfType(Of TextBox).Single.Text
+        Dim sText As String = ReportText(rv)
         Assert.Contains("Patient: Ann Appt", sText)
         Assert.Contains(Today.AddDays(4).ToShortDateString, sText)
         Assert.Contains("Office Visit", sText)
@@ -192,7 +123,7 @@ Public Class AppointmentTests
         Dim lv As LinkVisits = Opened(Of LinkVisits)(Sub() Press(f, "pbLinkVisit"))
         Assert.Equal(3, Grid(lv).Rows.Count)
         Grid(lv).Select(RowOf(Grid(lv), nVisit), 1)
-        Answer(DialogResult.Yes, Sub() Press(lv, "pbLinkVisit"))
+        Answering(Sub() Press(lv, "pbLinkVisit"))
         Assert.Equal(nVisit, CInt(Value("SELECT visit_id FROM appointments WHERE appointment_id = @p0", nAppt)))
         Assert.Equal(nAppt, CInt(Value("SELECT appointment_id FROM visits WHERE visit_id = @p0", nVisit)))
     End Sub
@@ -205,7 +136,7 @@ Public Class AppointmentTests
         Dim f As ViewAppointments = Show(New ViewAppointments(nPatient))
         Grid(f)(RowOf(Grid(f), nAppt), "cb") = True
         Dim cc As PatientCaseCopy = Nothing
-        Answer(DialogResult.Yes, Sub() cc = Opened(Of PatientCaseCopy)(Sub() Press(f, "pbSwitchCase")))
+        Answering(Sub() cc = Opened(Of PatientCaseCopy)(Sub() Press(f, "pbSwitchCase")))
         Assert.Equal("Switch Case", Ctl(Of Button)(cc, "pbCopy").Text)
         Dim lv As ListView = Ctl(Of ListView)(cc, "lvCases")
         For Each it As ListViewItem In lv.Items

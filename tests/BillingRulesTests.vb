@@ -1,5 +1,4 @@
 Imports melralin.solutions.globals
-Imports melralin.solutions.swdbhelper
 
 ''' <summary>
 ''' The billing rules the payment and history screens rest on: how payments pay charges, the
@@ -7,18 +6,6 @@ Imports melralin.solutions.swdbhelper
 ''' its own.
 ''' </summary>
 Public Class BillingRulesTests
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray aValues() As Object)
-        dbHelper.ExecuteNonQuery(swglobals.gDBConnection1, CommandType.Text, sSQL, aValues.Select(Function(v, i) New SqlParameter("@p" & i, v)).ToArray)
-    End Sub
-
-    Private Shared Function Value(ByVal sSQL As String, ByVal ParamArray aValues() As Object) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(swglobals.gDBConnection1, CommandType.Text, sSQL, aValues.Select(Function(v, i) New SqlParameter("@p" & i, v)).ToArray)
-        dr.Read()
-        Dim o As Object = dr(0)
-        dr.Close()
-        Return o
-    End Function
 
     ' A transaction of the patient on case 1, with a charge line for each amount (patient share only).
     Private Shared Function Transaction(ByVal nPatientId As Integer, ByVal dtPayment As Date, ByVal ParamArray aCharges() As Decimal) As Integer

@@ -1,44 +1,14 @@
-Imports System.Reflection
 Imports melralin.solutions.globals.swglobals
-Imports melralin.solutions.swdbhelper
 Imports melralin.solutions.chirowrite.patient
 
 ' The case screen (PatientCasesEdit) and the windows it opens, on the SQL Server stand-in.
 Public Class CaseTests
-    Implements IDisposable
-
-    Private ReadOnly aBefore As List(Of Form) = OpenForms()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        OpenForms().Except(aBefore).ToList.ForEach(Sub(f) f.Close())
-    End Sub
+    Inherits FormTests
 
 #Region "Helpers"
-    Private Shared Function OpenForms() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).ToList
-    End Function
-
-    Private Shared Function Params(ByVal a() As Object) As SqlParameter()
-        Return a.Select(Function(v, i) New SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray
-    End Function
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray a() As Object)
-        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL, Params(a))
-    End Sub
-
-    Private Shared Function Value(ByVal sSQL As String, ByVal ParamArray a() As Object) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sSQL, Params(a))
-        Dim o As Object = Nothing
-        If dr.Read Then o = dr(0)
-        dr.Close()
-        Return o
-    End Function
-
     ' a patient "Case Tester" with case 1
     Private Shared Function NewPatient() As Integer
-        TestDatabase.Connect()
-        Dim n As Integer = GetKey("patient", "patient_id")
-        Exec("INSERT INTO patient (patient_id, first_name, last_name) VALUES (@p0, 'Case', 'Tester')", n)
+        Dim n As Integer = TestHelpers.NewPatient("Case", "Tester")
         Exec("INSERT INTO cases (patient_id, case_id, case_type_id, case_description, status) VALUES (@p0, 1, 1, 'Back', 'Active')", n)
         Return n
     End Function
@@ -50,49 +20,12 @@ Public Class CaseTests
     End Function
 
     Private Shared Function Open(ByVal nPatientId As Integer, ByVal nCaseId As Integer) As PatientCasesEdit
-        Dim f As New PatientCasesEdit(nPatientId, nCaseId)
-        f.Show()
-        Return f
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
+        Return Show(New PatientCasesEdit(nPatientId, nCaseId))
     End Function
 
     Private Shared Function Txt(ByVal f As Form, ByVal sName As String) As String
         Return Ctl(Of Control)(f, sName).Text
     End Function
-
-    ' clicks a button, first opening the tab page it is on
-    Private Shared Sub Press(ByVal f As Form, ByVal sName As String)
-        Dim b As Button = Ctl(Of Button)(f, sName)
-        Dim c As Control = b
-        While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        End While
-        b.PerformClick()
-    End Sub
-
-    Private Shared Function Menu(ByVal f As Form, ByVal sName As String) As MenuItem
-        Return CType(f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MenuItem)
-    End Function
-
-    ' the window of type T that act opens
-    Private Shared Function Opened(Of T As Form)(ByVal act As Action) As T
-        Dim aOld As List(Of Form) = OpenForms()
-        act()
-        Return OpenForms().Except(aOld).OfType(Of T).Single
-    End Function
-
-    ' runs act, answering every message box it shows with res
-    Private Shared Sub Answer(ByVal res As DialogResult, ByVal act As Action)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub() OpenForms().Where(Function(o) o.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(o) o.DialogResult = res)
-            t.Start()
-            act()
-        End Using
-    End Sub
 
     Private Shared Function Ink(ByVal f As Form) As Microsoft.Ink.InkPicture
         Return Ctl(Of Microsoft.Ink.InkPicture)(f, "ipCaseSummary")
@@ -211,11 +144,7 @@ Public Class CaseTests
         Press(f, "pbDeleteIns3")
         Assert.Equal(-1, Ctl(Of ComboBox)(f, "cmbInsurance3").SelectedIndex)
         Assert.True(f.SaveForm())
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, "SELECT insurance_id, insur_policy_no, insur_signature_dt, insurance_id2, insur_policy_no2, insur_signature_dt2, insurance_id3 FROM cases WHERE patient_id = @p0", Params({nPatient}))
-        dr.Read()
-        Dim a(6) As Object
-        dr.GetValues(a)
-        dr.Close()
+        Dim a As Object() = Rows("SELECT insurance_id, insur_policy_no, insur_signature_dt, insurance_id2, insur_policy_no2, insur_signature_dt2, insurance_id3 FROM cases WHERE patient_id = @p0", nPatient).Single
         Assert.Equal({aIns(1), "P2", #5/5/2024#, aIns(0), "P1", DBNull.Value, DBNull.Value}, a.Select(Function(o) If(TypeOf o Is Date OrElse TypeOf o Is String OrElse IsDBNull(o), o, CInt(o))))
     End Sub
 
@@ -232,7 +161,7 @@ Public Class CaseTests
         Grid(f).Select(1, 1)
         pc = Opened(Of PatientCaseCondition)(Sub() Press(f, "pbEditCondition"))
         Assert.Equal(nCondition.ToString, Txt(pc, "txtConditionId"))
-        Answer(DialogResult.Yes, Sub() Menu(f, "miDeleteCondition").PerformClick())
+        Answering(Sub() Menu(f, "miDeleteCondition").PerformClick())
         Assert.Equal(1, Grid(f).Rows.Count)
         Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM patient_condition WHERE patient_id = @p0", nPatient)))
     End Sub
@@ -253,9 +182,9 @@ Public Class CaseTests
         lv.Items(0).Selected = True
         pa = Opened(Of PatientCasePriorAuth)(Sub() Press(f, "pbEditPriorAuth"))
         Assert.Equal(lv.Items(0).Text, Txt(pa, "txtPriorAuthId"))
-        Answer(DialogResult.No, Sub() Menu(f, "miDeletePriorAuthItem").PerformClick())
+        Answering(Sub() Menu(f, "miDeletePriorAuthItem").PerformClick(), DialogResult.No)
         Assert.Equal(1, lv.Items.Count)
-        Answer(DialogResult.Yes, Sub() Menu(f, "miDeletePriorAuthItem").PerformClick())
+        Answering(Sub() Menu(f, "miDeletePriorAuthItem").PerformClick())
         Assert.Equal(0, lv.Items.Count)
         Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM patient_prior_auth WHERE patient_id = @p0", nPatient)))
     End Sub
@@ -320,9 +249,8 @@ Public Class CaseTests
         Exec("INSERT INTO patient_payment_detail (payment_id, cpt_code_id, description, amt, total_amt) VALUES (@p0, 0, 'Cash', 20, 20)", nPayment)
         Dim f As PatientCasesEdit = Open(nPatient, 1)
         Dim rv As SchedulerShared.ReportViewer = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrintCase"))
-        Dim sText As String = rv.Controls.OfType(Of TextBox).Single.Text
-        Assert.Contains("Patient: Case Tester", sText)
-        Assert.Contains("Payment - Cash", sText)
+        Assert.Contains("Patient: Case Tester", ReportText(rv))
+        Assert.Contains("Payment - Cash", ReportText(rv))
     End Sub
 
     <Fact>
@@ -344,7 +272,7 @@ Public Class CaseTests
         Dim txt As TextBox = Ctl(Of TextBox)(f, "txtVisitsAllowed")
         Dim dtp As DateTimePicker = Ctl(Of DateTimePicker)(f, "dtpStartVisitCount")
         txt.Text = "12"
-        GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(txt, {EventArgs.Empty})
+        Invoke(txt, "OnLeave", EventArgs.Empty)
         Assert.True(dtp.Checked)
         Assert.Equal(Today, dtp.Value.Date)
     End Sub
@@ -366,18 +294,15 @@ Public Class CaseTests
     Public Sub DeleteImageClearsTheCaseSummaryInk()
         Dim nPatient As Integer = NewPatient()
         Dim f As PatientCasesEdit = Open(nPatient, 1)
-        Dim fnPopup As MethodInfo = GetType(ContextMenu).GetMethod("OnPopup", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        fnPopup.Invoke(Ink(f).ContextMenu, {EventArgs.Empty})
+        Invoke(Ink(f).ContextMenu, "OnPopup", EventArgs.Empty)
         Assert.False(Menu(f, "miDeleteVisit").Enabled)
         Ink(f).InkEnabled = True          ' the pen of the ink toolbar
-        For Each sOn As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-            GetType(Control).GetMethod(sOn, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ink(f), {New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0)})
-        Next
+        Draw(Ink(f), New Drawing.Point(20, 20), New Drawing.Point(20, 20))
         Assert.True(f.SaveForm())
         Assert.False(IsDBNull(Value("SELECT summary_image FROM cases WHERE patient_id = @p0", nPatient)))
         f.Close()
         f = Open(nPatient, 1)
-        fnPopup.Invoke(Ink(f).ContextMenu, {EventArgs.Empty})
+        Invoke(Ink(f).ContextMenu, "OnPopup", EventArgs.Empty)
         Assert.True(Menu(f, "miDeleteVisit").Enabled)
         Menu(f, "miDeleteVisit").PerformClick()
         Assert.True(f.SaveForm())

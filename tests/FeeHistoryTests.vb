@@ -1,46 +1,16 @@
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports melralin.solutions.globals
 Imports melralin.solutions.globals.swglobals
-Imports melralin.solutions.swdbhelper
 Imports melralin.solutions.chirowrite.patient
 
 ' The transaction history (PatientFeeHistory) and the windows it opens, on the SQL Server stand-in.
 Public Class FeeHistoryTests
-    Implements IDisposable
-
-    Private ReadOnly aBefore As List(Of Form) = OpenForms()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Answer(DialogResult.Yes, Sub() OpenForms().Except(aBefore).ToList.ForEach(Sub(f) f.Close()))
-    End Sub
+    Inherits FormTests
 
 #Region "Helpers"
-    Private Shared Function OpenForms() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).ToList
-    End Function
-
-    Private Shared Function Params(ByVal a() As Object) As SqlParameter()
-        Return a.Select(Function(v, i) New SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray
-    End Function
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray a() As Object)
-        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL, Params(a))
-    End Sub
-
-    Private Shared Function Value(ByVal sSQL As String, ByVal ParamArray a() As Object) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sSQL, Params(a))
-        Dim o As Object = Nothing
-        If dr.Read Then o = dr(0)
-        dr.Close()
-        Return o
-    End Function
-
     ' a patient with case 1
     Private Shared Function NewPatient() As Integer
-        TestDatabase.Connect()
-        Dim n As Integer = GetKey("patient", "patient_id")
-        Exec("INSERT INTO patient (patient_id, first_name, last_name) VALUES (@p0, 'Fee', 'History')", n)
+        Dim n As Integer = TestHelpers.NewPatient("Fee", "History")
         Exec("INSERT INTO cases (patient_id, case_id, case_description, pay_type) VALUES (@p0, 1, 'Back', 'Cash')", n)
         Return n
     End Function
@@ -67,13 +37,7 @@ Public Class FeeHistoryTests
     End Function
 
     Private Shared Function Open(ByVal nPatientId As Integer) As PatientFeeHistory
-        Dim f As New PatientFeeHistory(nPatientId)
-        f.Show()
-        Return f
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
+        Return Show(New PatientFeeHistory(nPatientId))
     End Function
 
     Private Shared Function Grid(ByVal f As Form, Optional ByVal sName As String = "fgFeeHistory") As C1FlexGrid
@@ -88,48 +52,12 @@ Public Class FeeHistoryTests
         Return g.Rows.Cast(Of Row).Where(Function(r) r.Index > 0)
     End Function
 
-    Private Shared Function Menu(ByVal f As Form, ByVal sName As String) As MenuItem
-        Return CType(f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MenuItem)
-    End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal sName As String)
-        Ctl(Of Button)(f, sName).PerformClick()
-    End Sub
-
     ' selects the first grid row of the transaction (a charge line, a payment line or any row)
     Private Shared Sub SelectLine(ByVal f As Form, ByVal nPaymentId As Integer, Optional ByVal sStyle As String = "*")
         Dim g As C1FlexGrid = Grid(f)
         g.Select(Rows(g).First(Function(r) intNullToEmpty(r("Payment_Id")) = nPaymentId AndAlso
                      (sStyle = "*" OrElse If(r.Style Is Nothing, "", r.Style.Name) = sStyle)).Index, 3)
     End Sub
-
-    ' runs act, answering every message box it shows with res; returns their texts
-    Private Shared Function Answer(ByVal res As DialogResult, ByVal act As Action) As List(Of String)
-        Dim aTexts As New List(Of String)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In OpenForms().Where(Function(o) o.GetType.Name = "MessageBoxForm" AndAlso o.DialogResult = DialogResult.None)
-                                       Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       aTexts.Add(If(fi Is Nothing, "", sNullToEmpty(fi.GetValue(f))))
-                                       f.DialogResult = res
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        Return aTexts
-    End Function
-
-    ' the window of type T that act opens
-    Private Shared Function Opened(Of T As Form)(ByVal act As Action) As T
-        Dim aOld As List(Of Form) = OpenForms()
-        act()
-        Return OpenForms().Except(aOld).OfType(Of T).Single
-    End Function
-
-    Private Shared Function ReportText(ByVal rv As SchedulerShared.ReportViewer) As String
-        Return rv.Controls.OfType(Of TextBox).Single.Text
-    End Function
 #End Region
 
     <Fact>
@@ -194,7 +122,7 @@ Public Class FeeHistoryTests
         SelectLine(f, nPayment)
         gXChargeEnabled = True          ' the card line goes to the card processor (the stand-in)
         Try
-            Assert.Equal(2, Answer(DialogResult.Yes, Sub() Menu(f, "miReverseTransaction").PerformClick()).Count)
+            Assert.Equal(2, Answering(Sub() Menu(f, "miReverseTransaction").PerformClick()).Count)
         Finally
             gXChargeEnabled = False
         End Try
@@ -211,10 +139,10 @@ Public Class FeeHistoryTests
         Exec("UPDATE patient_payment SET claim_generated = 'Y' WHERE payment_id = @p0", nPayment)
         Dim f As PatientFeeHistory = Open(nPatient)
         SelectLine(f, nPayment)
-        Assert.Contains("cannot be edited", Answer(DialogResult.Yes, Sub() Menu(f, "miEditTransaction").PerformClick()).Single)
-        Assert.Contains("cannot be reversed", Answer(DialogResult.Yes, Sub() Menu(f, "miReverseTransaction").PerformClick()).Single)
+        Assert.Contains("cannot be edited", Answering(Sub() Menu(f, "miEditTransaction").PerformClick()).Single)
+        Assert.Contains("cannot be reversed", Answering(Sub() Menu(f, "miReverseTransaction").PerformClick()).Single)
         Assert.True(IsDBNull(Value("SELECT reversed FROM patient_payment WHERE payment_id = @p0", nPayment)))
-        Answer(DialogResult.Yes, Sub() Menu(f, "miReverseTransWithinClaim").PerformClick())
+        Answering(Sub() Menu(f, "miReverseTransWithinClaim").PerformClick())
         Assert.Equal("Y", Value("SELECT reversed FROM patient_payment WHERE payment_id = @p0", nPayment))
         Assert.Equal(0D, Amount(f, "txtTotalDue"))
     End Sub
@@ -231,7 +159,7 @@ Public Class FeeHistoryTests
         Grid(rw, "fgBilledCodes")(1, "mark") = True
         Grid(rw, "fgPayments")(1, 0) = "Cash"
         Grid(rw, "fgPayments")(1, 1) = -20D
-        Answer(DialogResult.Yes, Sub() Press(rw, "swButtonSave"))
+        Answering(Sub() Press(rw, "swButtonSave"))
         Dim nRefund As Integer = CInt(Value("SELECT MAX(payment_id) FROM patient_payment WHERE patient_id = @p0", nPatient))
         Assert.NotEqual(nPayment, nRefund)
         Assert.Equal(DetailId(nPayment, True), CInt(Value("SELECT parent_detail_id FROM patient_payment_detail WHERE payment_id = @p0 AND cpt_code_id <> 0", nRefund)))
@@ -248,7 +176,7 @@ Public Class FeeHistoryTests
         Dim f As PatientFeeHistory = Open(nPatient)
         SelectLine(f, nPayment)
         Dim rv As SchedulerShared.ReportViewer = Nothing
-        Answer(DialogResult.Yes, Sub() rv = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrintHistory")))
+        Answering(Sub() rv = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrintHistory")))
         Assert.Contains("Payment - Cash", ReportText(rv))
         Assert.Contains(25D.ToString("c"), ReportText(rv))
         rv = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "pbPrintAllReceipt"))
@@ -287,7 +215,7 @@ Public Class FeeHistoryTests
         Ctl(Of ComboBox)(f, "cmbCases").SelectedIndex = 0
         Dim ab2 As AdjustPatientBalances2 = Opened(Of AdjustPatientBalances2)(Sub() Press(f, "pbUpdateBalances"))
         Ctl(Of ComboBox)(ab2, "cmbOption").SelectedIndex = 2      ' balances belong to the patient
-        Answer(DialogResult.Yes, Sub() Press(ab2, "swButtonSave"))
+        Answering(Sub() Press(ab2, "swButtonSave"))
         Assert.Equal(37D, Amount(f, "txtPatientOwes"))
     End Sub
 
@@ -301,13 +229,13 @@ Public Class FeeHistoryTests
         Dim Balances As Func(Of String) = Function() String.Join(",", {"pat_balance", "pat_due_amt", "ins_balance", "ins_due_amt"}.Select(
             Function(c) decNullToZero(Value("SELECT " & c & " FROM patient_payment_detail WHERE detail_id = @p0", nCharge)).ToString("0")))
         SelectLine(f, nPayment, "")
-        Answer(DialogResult.Yes, Sub() Menu(f, "miSwapPatientBalTiIns").PerformClick())
+        Answering(Sub() Menu(f, "miSwapPatientBalTiIns").PerformClick())
         Assert.Equal("0,0,50,50", Balances())
         SelectLine(f, nPayment, "")
-        Answer(DialogResult.Yes, Sub() Menu(f, "mmuInsBalToZero").PerformClick())
+        Answering(Sub() Menu(f, "mmuInsBalToZero").PerformClick())
         Exec("UPDATE patient_payment_detail SET pat_balance = 5 WHERE detail_id = @p0", nCharge)
         SelectLine(f, nPayment, "")
-        Answer(DialogResult.Yes, Sub() Menu(f, "mmuPatBalToZero").PerformClick())
+        Answering(Sub() Menu(f, "mmuPatBalToZero").PerformClick())
         Assert.Equal("0,0,0,50", Balances())
     End Sub
 
@@ -322,7 +250,7 @@ Public Class FeeHistoryTests
         Dim f As PatientFeeHistory = Open(nPatient)
         Assert.Equal(0D, Amount(f, "txtTotalBalance"))
         SelectLine(f, nPayment, "PaymentRow")
-        Answer(DialogResult.Yes, Sub() Menu(f, "miMembershipPrepaid").PerformClick())
+        Answering(Sub() Menu(f, "miMembershipPrepaid").PerformClick())
         Assert.Equal(60D, CDec(Value("SELECT unused_payment_amt FROM patient_payment_detail WHERE detail_id = @p0", DetailId(nPayment, False))))
         Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM insurance_payment_distribution WHERE payment_id = @p0", nPayment)))
         Assert.Equal(-60D, Amount(f, "txtTotalBalance"))
@@ -352,7 +280,7 @@ Public Class FeeHistoryTests
             cmbFilter.SelectedIndex = cmbFilter.FindStringExact("Include Details")
             Press(f, "pbRefresh")
             Grid(f).Select(Rows(Grid(f)).Single(Function(r) r.Style IsNot Nothing AndAlso r.Style.Name = "InsPaymentRow" AndAlso intNullToEmpty(r("Payment_Id")) = nAdjust).Index, 3)
-            Answer(DialogResult.Yes, Sub() Menu(f, "miDeleteAdjustment").PerformClick())
+            Answering(Sub() Menu(f, "miDeleteAdjustment").PerformClick())
             Assert.Null(Value("SELECT trans_code FROM insurance_payment_distribution WHERE insurance_payment_distrib_id = @p0", nAdjust))
         Finally
             gInsuranceBillingEnabled = False
@@ -371,13 +299,13 @@ Public Class FeeHistoryTests
         Dim f As PatientFeeHistory = Open(nPatient)
         SelectLine(f, nPayment)
         Dim dx As DXPointing = Nothing
-        Answer(DialogResult.Yes, Sub()
-                                     Opened(Of PatientPayment)(Sub() Press(f, "pbViewDetails"))
-                                     Opened(Of PatientPayment)(Sub() Press(f, "pbNew"))
-                                     Opened(Of PatientPayment)(Sub() Menu(f, "miEditTransaction").PerformClick())
-                                     Opened(Of ViewAppointments)(Sub() Press(f, "pbViewAppointments"))
-                                     dx = Opened(Of DXPointing)(Sub() Menu(f, "miDiagnosisPointing").PerformClick())
-                                 End Sub)
+        Answering(Sub()
+                      Opened(Of PatientPayment)(Sub() Press(f, "pbViewDetails"))
+                      Opened(Of PatientPayment)(Sub() Press(f, "pbNew"))
+                      Opened(Of PatientPayment)(Sub() Menu(f, "miEditTransaction").PerformClick())
+                      Opened(Of ViewAppointments)(Sub() Press(f, "pbViewAppointments"))
+                      dx = Opened(Of DXPointing)(Sub() Menu(f, "miDiagnosisPointing").PerformClick())
+                  End Sub)
         Assert.Equal(nPatient, dx.PatientId)
         Assert.Equal(1, dx.CaseId)
     End Sub

@@ -1,79 +1,22 @@
 Imports System.IO
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports melralin.solutions.globals.swglobals
-Imports melralin.solutions.swdbhelper
 Imports melralin.solutions.chirowrite.patient
 
 ' The patient screen (PatientEdit) with its scan, X-ray, label, race, SMS and question jobs, and the
 ' misc note screen (PatientMiscEdit), opened as the main window opens them, on the SQL Server stand-in.
 Public Class PatientEditTests
-    Implements IDisposable
-
-    Private ReadOnly aBefore As List(Of Form) = OpenForms()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Answer(DialogResult.Yes, Sub() OpenForms().Except(aBefore).ToList.ForEach(Sub(f) f.Close()))
-    End Sub
+    Inherits FormTests
 
 #Region "Helpers"
-    Private Shared Function OpenForms() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).ToList
-    End Function
-
-    Private Shared Function Params(ByVal a() As Object) As SqlParameter()
-        Return a.Select(Function(v, i) New SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray
-    End Function
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray a() As Object)
-        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL, Params(a))
-    End Sub
-
-    Private Shared Function Value(ByVal sSQL As String, ByVal ParamArray a() As Object) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sSQL, Params(a))
-        Dim o As Object = Nothing
-        If dr.Read Then o = dr(0)
-        dr.Close()
-        Return o
-    End Function
-
     Private Shared Function NewPatient(ByVal sLastName As String) As Integer
-        TestDatabase.Connect()
-        Dim n As Integer = GetKey("patient", "patient_id")
-        Exec("INSERT INTO patient (patient_id, first_name, last_name, sex, date_of_birth, city, phone_1, race) VALUES (@p0, 'Ann', @p1, 'Female', @p2, 'Springfield', '(555) 123-4567', 'White')",
-             n, sLastName, New Date(1980, 3, 5))
+        Dim n As Integer = TestHelpers.NewPatient("Ann", sLastName)
+        Exec("UPDATE patient SET sex = 'Female', date_of_birth = @p1, city = 'Springfield', phone_1 = '(555) 123-4567', race = 'White' WHERE patient_id = @p0", n, New Date(1980, 3, 5))
         Return n
     End Function
 
     Private Shared Function Open(ByVal nPatientId As Integer) As PatientEdit
-        Dim f As New PatientEdit(nPatientId, "Patient")
-        f.Show()
-        Return f
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
-    End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal sName As String)
-        Ctl(Of Button)(f, sName).PerformClick()
-    End Sub
-
-    ' runs act, answering every message box it shows with res; returns their texts
-    Private Shared Function Answer(ByVal res As DialogResult, ByVal act As Action) As List(Of String)
-        Dim aTexts As New List(Of String)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In OpenForms().Where(Function(o) o.GetType.Name = "MessageBoxForm" AndAlso o.DialogResult = DialogResult.None)
-                                       Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       aTexts.Add(If(fi Is Nothing, "", sNullToEmpty(fi.GetValue(f))))
-                                       f.DialogResult = res
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        Return aTexts
+        Return Show(New PatientEdit(nPatientId, "Patient"))
     End Function
 
     ' runs act; the first new window that fits is handed to use once it is shown; returns it
@@ -127,7 +70,7 @@ Public Class PatientEditTests
         TestDatabase.Connect()
         Using mw As New MainWindow
             mw.Show()
-            GetType(MainWindow).GetMethod("NewPatient", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mw, Nothing)
+            Invoke(mw, "NewPatient")
             Dim f As PatientEdit = mw.MdiChildren.OfType(Of PatientEdit).Single
             Assert.Equal("Add New Patient", f.Text)
             Ctl(Of TextBox)(f, "txtLastName").Text = "Brandnew"
@@ -146,7 +89,7 @@ Public Class PatientEditTests
         Dim f As PatientEdit = Open(0)
         Ctl(Of TextBox)(f, "txtFirstName").Text = "Nolast"
         Ctl(Of TextBox)(f, "txtDateOfBirth").Text = "03/0_/____"
-        Dim aTexts As List(Of String) = Answer(DialogResult.OK, Sub() Press(f, "swButtonSave"))
+        Dim aTexts As List(Of String) = Answering(Sub() Press(f, "swButtonSave"), DialogResult.OK)
         Assert.Contains("Please enter a value for the Last Name field.", String.Join(vbCrLf, aTexts))
         Assert.Contains("date of birth", String.Join(vbCrLf, aTexts))
         Assert.False(f.IsDisposed)
@@ -157,11 +100,10 @@ Public Class PatientEditTests
     Public Sub ScanCodeFillsTheScannedId()
         Dim n As Integer = NewPatient("Scanned")
         Dim f As PatientEdit = Open(n)
-        Dim mKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic)
         WithDialog(Function(d) TypeOf d Is ScanCode,
                    Sub(d)
                        For Each ch As Char In Chr(2) & "A1234" & Chr(3)
-                           mKeyPress.Invoke(d, {New KeyPressEventArgs(ch)})
+                           Invoke(d, "OnKeyPress", New KeyPressEventArgs(ch))
                        Next
                    End Sub, Sub() Press(f, "btnScanCode"))
         Assert.Equal("A1234", Ctl(Of TextBox)(f, "txtScannedId").Text)
@@ -175,7 +117,7 @@ Public Class PatientEditTests
         Dim sFolder As String = TempFolder()
         XRaySettings(sFolder, "")
         Dim f As PatientEdit = Open(n)
-        Assert.Equal({"Patient file exported."}, Answer(DialogResult.OK, Sub() Press(f, "btnXRayExport")))
+        Assert.Equal({"Patient file exported."}, Answering(Sub() Press(f, "btnXRayExport"), DialogResult.OK))
         Dim sFile As String = File.ReadAllText(Path.Combine(sFolder, "patients.txt"))
         Assert.Contains("#PATIENT_NUMBER" & vbCrLf & n & vbCrLf & "#PATIENT_NAME" & vbCrLf & "Xrayout^Ann" & vbCrLf & "#PATIENT_BIRTH_DATE" & vbCrLf & "19800305" & vbCrLf & "#PATIENT_GENDER" & vbCrLf & "F", sFile)
         Assert.Contains("#PATIENT_HOME_PHONE" & vbCrLf & "5551234567", sFile)
@@ -188,11 +130,11 @@ Public Class PatientEditTests
         File.WriteAllText(Path.Combine(sFolder, n & "_front.jpg"), "x")
         XRaySettings("", sFolder)
         Dim f As PatientEdit = Open(n)
-        Assert.Equal({"Finished importing."}, Answer(DialogResult.OK, Sub() Press(f, "SwButtonGeneric1")))
+        Assert.Equal({"Finished importing."}, Answering(Sub() Press(f, "SwButtonGeneric1"), DialogResult.OK))
         Assert.True(File.Exists(Path.Combine(sFolder, n.ToString, n & "_front.jpg")))
         Assert.EndsWith(n & "_front.jpg", sNullToEmpty(Value("SELECT image_path FROM patient_images WHERE patient_id = @p0 AND image_type_id = 2", n)))
         ' a second import files nothing twice
-        Answer(DialogResult.OK, Sub() Press(f, "SwButtonGeneric1"))
+        Answering(Sub() Press(f, "SwButtonGeneric1"), DialogResult.OK)
         Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM patient_images WHERE patient_id = @p0", n)))
     End Sub
 
@@ -201,7 +143,7 @@ Public Class PatientEditTests
         TestDatabase.Connect()
         XRaySettings(TempFolder(), TempFolder())
         Dim f As PatientEdit = Open(0)
-        Assert.Equal({"Please save the new patient first."}, Answer(DialogResult.OK, Sub() Press(f, "btnXRayExport")))
+        Assert.Equal({"Please save the new patient first."}, Answering(Sub() Press(f, "btnXRayExport"), DialogResult.OK))
     End Sub
 
     <Fact>
@@ -209,7 +151,7 @@ Public Class PatientEditTests
         Dim n As Integer = NewPatient("Label")
         Exec("UPDATE patient SET address_1 = '12 Elm St', state = 'IL', zip = '62701' WHERE patient_id = @p0", n)
         Dim f As PatientEdit = Open(n)
-        Dim aTexts As List(Of String) = Answer(DialogResult.OK, Sub() Press(f, "btnPrintLabel"))
+        Dim aTexts As List(Of String) = Answering(Sub() Press(f, "btnPrintLabel"), DialogResult.OK)
         Assert.Contains("Ann Label" & vbCrLf & "12 Elm St" & vbCrLf & "Springfield, IL 62701", aTexts.Single)
     End Sub
 
@@ -259,14 +201,14 @@ Public Class PatientEditTests
         Assert.Equal("Favourite sport?", r("question"))
         Assert.Equal("Golf", r("answer"))
         fg.Select(r.Index, 1)
-        GetType(C1FlexGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(fg, {New MouseEventArgs(MouseButtons.Right, 1, -1, -1, 0)})
-        Dim mi As MenuItem = CType(GetType(PatientEdit).GetProperty("miEdit", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MenuItem)
+        Invoke(fg, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, -1, -1, 0))
+        Dim mi As MenuItem = Menu(f, "miEdit")
         Assert.Same(mi.Parent, fg.ContextMenu)
         WithDialog(Function(d) d.Controls.Find("txtAnswer", True).Any,
                    Sub(d)
-                       Assert.Equal("Golf", d.Controls.Find("txtAnswer", True)(0).Text)
-                       d.Controls.Find("txtAnswer", True)(0).Text = "Tennis"
-                       CType(d.Controls.Find("pbOk", True)(0), Button).PerformClick()
+                       Assert.Equal("Golf", Ctl(Of Control)(d, "txtAnswer").Text)
+                       Ctl(Of Control)(d, "txtAnswer").Text = "Tennis"
+                       Press(d, "pbOk")
                    End Sub, Sub() mi.PerformClick())
         Assert.Equal("Tennis", r("answer"))
         Assert.Equal("Tennis", Value("SELECT answer FROM patient_custom_answers WHERE patient_id = @p0 AND q_id = @p1", n, q))
@@ -312,7 +254,7 @@ Public Class PatientEditTests
         Dim cmbCase As ComboBox = Ctl(Of ComboBox)(f, "cmbCase")
         Assert.StartsWith("Neck", cmbCase.Text)
         cmbCase.SelectedIndex = cmbCase.FindString("Knee")
-        Dim aTexts As List(Of String) = Answer(DialogResult.Yes, Sub() Assert.True(f.SaveForm()))
+        Dim aTexts As List(Of String) = Answering(Sub() Assert.True(f.SaveForm()))
         Assert.Contains("You have requested to change this Note to another Case.  Do you wish to proceed?", aTexts)
         Assert.Equal(2, CInt(Value("SELECT case_id FROM patient_misc_notes WHERE patient_id = @p0 AND note_id = @p1", n, nNote)))
         Assert.Equal("New text", Value("SELECT misc_note FROM patient_misc_notes WHERE patient_id = @p0 AND note_id = @p1", n, nNote))

@@ -7,14 +7,6 @@ Imports melralin.solutions.swdbhelper
 ''' </summary>
 Public Class SqlServerStandInTests
 
-    Private Shared Function Value(ByVal conn As SqlConnection, ByVal sSQL As String) As Object
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(conn, CommandType.Text, sSQL)
-        dr.Read()
-        Dim o As Object = dr(0)
-        dr.Close()
-        Return o
-    End Function
-
     <Fact>
     Public Sub ParameterisedInsertReadsBack()
         TestDatabase.Connect()

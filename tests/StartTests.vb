@@ -1,5 +1,4 @@
 Imports melralin.solutions.globals
-Imports melralin.solutions.swdbhelper
 Imports melralin.solutions.chirowrite.patient
 
 Public Class StartTests
@@ -7,7 +6,7 @@ Public Class StartTests
     <Fact>
     Public Sub SetupOpensConnectionsAndLoadsFlags()
         TestDatabase.Connect()
-        dbHelper.ExecuteNonQuery(swglobals.gDBConnection1, CommandType.Text, "UPDATE system_settings SET display_middle_name = 'Y' WHERE system_id = 1")
+        Exec("UPDATE system_settings SET display_middle_name = 'Y' WHERE system_id = 1")
         For Each conn As SqlConnection In Connections()
             conn.Close()
         Next
@@ -19,7 +18,7 @@ Public Class StartTests
             Assert.True(swglobals.gDisplayMiddleName)
             Assert.Equal(1, swglobals.gnMiscPatientId)
         Finally
-            dbHelper.ExecuteNonQuery(swglobals.gDBConnection1, CommandType.Text, "UPDATE system_settings SET display_middle_name = NULL WHERE system_id = 1")
+            Exec("UPDATE system_settings SET display_middle_name = NULL WHERE system_id = 1")
             swglobals.LoadOptionFlags()
         End Try
     End Sub
@@ -31,18 +30,16 @@ Public Class StartTests
     <Fact>
     Public Sub PickedPatientOpensPatientEdit()
         TestDatabase.Connect()
-        Dim dr As SqlDataReader = dbHelper.ExecuteReader(swglobals.gDBConnection1, CommandType.Text, "SELECT patient_id, last_name FROM patient ORDER BY last_name, first_name")
-        dr.Read()
-        Dim nPatientId As Integer = CInt(dr("patient_id"))
-        Dim sLastName As String = dr("last_name").ToString
-        dr.Close()
+        Dim a As Object() = Rows("SELECT patient_id, last_name FROM patient ORDER BY last_name, first_name").First
+        Dim nPatientId As Integer = CInt(a(0))
+        Dim sLastName As String = a(1).ToString
         Using mw As New MainWindow
             mw.Show()
             Dim ps As PatientSearch = mw.FindPatient()
-            ps.Controls.Find("txtSearch", True)(0).Text = sLastName
-            CType(ps.Controls.Find("pbSelect", True)(0), Button).PerformClick()
+            Ctl(Of Control)(ps, "txtSearch").Text = sLastName
+            Press(ps, "pbSelect")
             Dim pe As PatientEdit = mw.MdiChildren.OfType(Of PatientEdit).Single
-            Assert.Equal(nPatientId.ToString, pe.Controls.Find("txtPatientId", True)(0).Text)
+            Assert.Equal(nPatientId.ToString, Ctl(Of Control)(pe, "txtPatientId").Text)
             Assert.Equal(nPatientId, swglobals.gnCurrentPatientId)
         End Using
     End Sub

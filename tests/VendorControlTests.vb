@@ -3,42 +3,22 @@
 ' totals, and calendar days coloured through BeforeDayFormat. Input goes through the controls' own
 ' key handlers; rows use ids 96001-96099.
 Imports System.Drawing
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports melralin.solutions.chirowrite.patient
 Imports melralin.solutions.globals.swglobals
-Imports melralin.solutions.swdbhelper
 
 Public Class VendorControlTests
-
-    Private Shared Sub Exec(ByVal sSQL As String, ByVal ParamArray values() As Object)
-        Dim params As New List(Of SqlParameter)
-        For i As Integer = 0 To values.Length - 1
-            params.Add(New SqlParameter("@p" & i.ToString, If(values(i), DBNull.Value)))
-        Next
-        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL, params.ToArray())
-    End Sub
 
     Private Shared Sub AddPatient(ByVal nId As Integer)
         Exec("insert into patient (patient_id, first_name, last_name) values (@p0, @p1, @p2)", nId, "Grid", "Tester")
         Exec("insert into cases (case_id, patient_id, case_description) values (@p0, @p1, @p2)", nId, nId, "Vendor control case")
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal frm As Form, ByVal sName As String) As T
-        Return DirectCast(frm.Controls.Find(sName, True)(0), T)
-    End Function
-
     ' Calls a control's own protected input handler (OnKeyDown ...), as a key press would.
     Private Shared Sub Press(ByVal ctl As Control, ByVal key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(key)})
+        Invoke(ctl, "OnKeyDown", New KeyEventArgs(key))
         Application.DoEvents()
     End Sub
-
-    Private Shared Function Opened(ByVal frm As Form) As Form
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
 
     <Fact>
     Public Sub ViewAppointments_ListsThePatientsAppointmentsAndTicksRows()
@@ -53,8 +33,8 @@ Public Class VendorControlTests
         Exec(sInsert, 96002, 96001, 96001, dtStart.AddDays(1), dtStart.AddDays(1).AddMinutes(30), "second", 96001, 96001, Nothing, 96001)
         Exec(sInsert, 96001, 96001, 96001, dtStart, dtStart.AddMinutes(30), "first", 96001, 96001, 96001, 96001)
 
-        Using frm As Form = Opened(New ViewAppointments(96001))
-            Dim fg As C1FlexGrid = Find(Of C1FlexGrid)(frm, "fgAppointmentList")
+        Using frm As Form = Show(New ViewAppointments(96001))
+            Dim fg As C1FlexGrid = Ctl(Of C1FlexGrid)(frm, "fgAppointmentList")
             Assert.Equal(3, fg.Rows.Count)
             Assert.Equal(96001, CInt(fg(1, 0)))
             Assert.Equal(96002, CInt(fg(2, 0)))
@@ -69,7 +49,7 @@ Public Class VendorControlTests
             Press(fg, Keys.Space)
             Assert.Equal(True, fg(2, "cb"))
             Assert.NotEqual(True, fg(1, "cb"))
-            Dim cbSelectAll As Object = frm.Controls.Find("cbSelectAll", True)(0)
+            Dim cbSelectAll As Object = Ctl(Of Control)(frm, "cbSelectAll")
             cbSelectAll.Checked = True
             Assert.Equal(True, fg(1, "cb"))
             Assert.Equal(True, fg(2, "cb"))
@@ -99,8 +79,8 @@ Public Class VendorControlTests
 
         Dim dx As New DXPointing(1, 96011, Today, charges)
         AddHandler dx.DiagnosisPointing, Sub(list As ArrayList, bUpdate As Boolean) handedBack = list
-        Using frm As Form = Opened(dx)
-            Dim fg As C1FlexGrid = Find(Of C1FlexGrid)(frm, "fgSelected")
+        Using frm As Form = Show(dx)
+            Dim fg As C1FlexGrid = Ctl(Of C1FlexGrid)(frm, "fgSelected")
             Assert.Equal(2, fg.Rows.Count)
             Assert.Equal("M54.5 - Low back pain", fg(1, 5))
             Assert.Null(fg(1, 6))
@@ -132,10 +112,10 @@ Public Class VendorControlTests
         Exec("insert into patient_payment_detail (payment_id, cpt_code_id, units, amt, total_amt) values (@p0, @p1, @p2, @p3, @p4)", 96021, 96021, 2, 20D, 40D)
         gnCurrentPatientId = 96021
 
-        Using frm As Form = Opened(New ReturnWindow(96021))
-            Dim fg As C1FlexGrid = Find(Of C1FlexGrid)(frm, "fgBilledCodes")
-            Dim txtSubTotal As C1.Win.C1Input.C1NumericEdit = Find(Of C1.Win.C1Input.C1NumericEdit)(frm, "txtSubTotal")
-            Dim txtOutstanding As C1.Win.C1Input.C1NumericEdit = Find(Of C1.Win.C1Input.C1NumericEdit)(frm, "txtOutstanding")
+        Using frm As Form = Show(New ReturnWindow(96021))
+            Dim fg As C1FlexGrid = Ctl(Of C1FlexGrid)(frm, "fgBilledCodes")
+            Dim txtSubTotal As C1.Win.C1Input.C1NumericEdit = Ctl(Of C1.Win.C1Input.C1NumericEdit)(frm, "txtSubTotal")
+            Dim txtOutstanding As C1.Win.C1Input.C1NumericEdit = Ctl(Of C1.Win.C1Input.C1NumericEdit)(frm, "txtOutstanding")
             Assert.Equal(2, fg.Rows.Count)
             Assert.Equal(20D, CDec(fg(1, "colAmount")))
 
@@ -157,8 +137,8 @@ Public Class VendorControlTests
         Exec("insert into patient_misc_notes (patient_id, case_id, note_id, note_dt, misc_note) values (@p0, @p1, @p2, @p3, @p4)", 96031, 96031, 96031, Today.AddDays(-14), "note")
         Exec("insert into appointments (appointment_id, patient_id, case_id, start_dt, end_dt) values (@p0, @p1, @p2, @p3, @p4)", 96031, 96031, 96031, Today.AddDays(5).AddHours(10), Today.AddDays(5).AddHours(11))
 
-        Using frm As Form = Opened(New PatientCalendar(Nothing, 96031, 96031))
-            Dim cal As C1.Win.C1Schedule.C1Calendar = Find(Of C1.Win.C1Schedule.C1Calendar)(frm, "C1Calendar1")
+        Using frm As Form = Show(New PatientCalendar(Nothing, 96031, 96031))
+            Dim cal As C1.Win.C1Schedule.C1Calendar = Ctl(Of C1.Win.C1Schedule.C1Calendar)(frm, "C1Calendar1")
             Using bmp As New Bitmap(cal.Width, cal.Height)
                 cal.DrawToBitmap(bmp, New Rectangle(0, 0, cal.Width, cal.Height))
                 Dim found As New HashSet(Of Integer)
