@@ -875,6 +875,7 @@ INSERT INTO providers (provider_id, first_name, last_name) VALUES (1, 'Pat', 'Pr
 INSERT INTO offices VALUES (1, 'Main Office', NULL, 0);
 INSERT INTO note_types VALUES (1, 'General', NULL);
 INSERT INTO image_type VALUES (1, 'Document', 'pdf', NULL), (2, 'Photo', 'jpg', NULL);
+INSERT INTO form_groups_details (form_id, description, file_path, image_type_id) VALUES (1, 'Consent to Treatment', 'src\Database\Consent.pdf', 1);
 INSERT INTO visit_type VALUES (1, 'Office Visit');
 INSERT INTO appointment_status VALUES (1, 'Scheduled'), (2, 'Checked In'), (3, 'Completed');
 INSERT INTO service_type VALUES (1, 'Treatment');

@@ -32,7 +32,7 @@ Public Class MainWindow
         IsMdiContainer = True
         Controls.Add(ms)
         MainMenuStrip = ms
-        Size = New Size(1024, 768)
+        Bounds = Screen.PrimaryScreen.WorkingArea
         Text = "Patients"
     End Sub
 
