@@ -864,7 +864,7 @@ CREATE TABLE form_groups (form_group_id INT PRIMARY KEY, description VARCHAR(100
 CREATE TABLE relationships (relationship_id INT PRIMARY KEY, description VARCHAR(100) COLLATE NOCASE);
 CREATE TABLE patient_sources (source_id INT PRIMARY KEY, description VARCHAR(100) COLLATE NOCASE);
 
-INSERT INTO system_settings (system_id, tax_rate, charges_sort_order, scan_path, scan_logging, misc_patient_id) VALUES (1, 0, 'Key', '/tmp/chirowrite/scans', 'N', 1);
+INSERT INTO system_settings (system_id, tax_rate, charges_sort_order, scan_path, scan_logging, misc_patient_id) VALUES (1, 7.25, 'Key', '/tmp/chirowrite/scans', 'N', 1);
 INSERT INTO patient (patient_id, first_name, last_name, status) VALUES (1, 'Misc', 'Walk-In', 'Active');
 INSERT INTO post_signature_settings (opening_instructions1, terms_and_agreements1, show_cpt_code, post_message1)
   VALUES ('Please review the procedures below.', 'I agree that these procedures were performed today.', 'Y', 'Thank you.');
@@ -875,12 +875,34 @@ INSERT INTO providers (provider_id, first_name, last_name) VALUES (1, 'Pat', 'Pr
 INSERT INTO offices VALUES (1, 'Main Office', NULL, 0);
 INSERT INTO note_types VALUES (1, 'General', NULL);
 INSERT INTO image_type VALUES (1, 'Document', 'pdf', NULL), (2, 'Photo', 'jpg', NULL);
-INSERT INTO form_groups_details (form_id, description, file_path, image_type_id) VALUES (1, 'Consent to Treatment', 'src\Database\Consent.pdf', 1);
+INSERT INTO form_groups_details (form_id, form_group_id, description, file_path, image_type_id) VALUES (1, 1, 'Consent to Treatment', 'src\Database\Consent.pdf', 1);
 INSERT INTO visit_type VALUES (1, 'Office Visit');
 INSERT INTO appointment_status VALUES (1, 'Scheduled'), (2, 'Checked In'), (3, 'Completed');
 INSERT INTO service_type VALUES (1, 'Treatment');
 INSERT INTO alert_types VALUES (1, 'General');
 INSERT INTO relationships VALUES (1, 'Spouse'), (2, 'Parent'), (3, 'Child'), (4, 'Other');
+INSERT INTO cpt_codes (cpt_code_id, cpt_code, description, taxable, purchase_price, type, file_to_insurance, group_charge, status, quantity) VALUES
+  (1, '99203', 'New patient exam', 'N', NULL, 'Billing', 'Y', 'N', 'Active', NULL),
+  (2, '98940', 'Chiropractic adjustment, 1-2 regions', 'N', NULL, 'Billing', 'Y', 'N', 'Active', NULL),
+  (3, '98941', 'Chiropractic adjustment, 3-4 regions', 'N', NULL, 'Billing', 'Y', 'N', 'Active', NULL),
+  (4, '97140', 'Manual therapy, each 15 min', 'N', NULL, 'Billing', 'Y', 'N', 'Active', NULL),
+  (5, '97110', 'Therapeutic exercise, each 15 min', 'N', NULL, 'Billing', 'Y', 'N', 'Active', NULL),
+  (6, 'ADJMT', 'Adjustment with manual therapy', 'N', NULL, 'Billing', 'Y', 'Y', 'Active', NULL),
+  (7, 'PILLOW', 'Cervical support pillow', 'Y', 18, 'Other', 'N', 'N', 'Active', 12);
+INSERT INTO cpt_codes_linked VALUES (6, 2), (6, 4);
+INSERT INTO fee_profiles_cpt_amt (fee_profile_id, cpt_code_id, fee_amt) VALUES (1, 1, 120), (1, 2, 45), (1, 3, 55), (1, 4, 40), (1, 5, 35), (1, 6, 85), (1, 7, 39.95);
+INSERT INTO categories VALUES (1, 'Visits', 'CPT', 1), (2, 'Therapy', 'CPT', 2), (3, 'Products', 'CPT', 3);
+INSERT INTO categories_mapping VALUES (1, 1, 'CPT', 1), (1, 2, 'CPT', 2), (1, 3, 'CPT', 3), (1, 6, 'CPT', 4), (1, 4, 'CPT', 5), (2, 4, 'CPT', 1), (2, 5, 'CPT', 2), (3, 7, 'CPT', 1);
+INSERT INTO insurance VALUES (1, 'Blue Cross Blue Shield', '(800) 555-0100'), (2, 'Medicare', '(800) 555-0199');
+INSERT INTO lawyers VALUES (1, 'Smith & Jones, Attorneys');
+INSERT INTO workflows VALUES (1, 'Standard Exam'), (2, 'Standard SOAP Note');
+INSERT INTO outcomes VALUES (1, 'Oswestry Low Back Index'), (2, 'Neck Disability Index');
+INSERT INTO form_groups VALUES (1, 'New Patient');
+INSERT INTO sms_providers VALUES (1, 'AT&T', 'txt.att.net'), (2, 'Verizon', 'vtext.com'), (3, 'T-Mobile', 'tmomail.net');
+INSERT INTO custom_questions VALUES (1, 'How did you hear about us?', 1);
+INSERT INTO ethnicities VALUES (1, 'Hispanic or Latino'), (2, 'Not Hispanic or Latino'), (3, 'Declined');
+INSERT INTO languages VALUES (1, 'English'), (2, 'Spanish');
+INSERT INTO patient_sources VALUES (1, 'Physician Referral'), (2, 'Friend or Family'), (3, 'Internet');
 
 INSERT INTO combobox_items VALUES
   (1, 'Mr.', 1), (1, 'Mrs.', 2), (1, 'Ms.', 3), (1, 'Miss', 4), (1, 'Dr.', 5),
@@ -898,7 +920,7 @@ INSERT INTO combobox_items VALUES
   (-91, 'Self', 1), (-91, 'Spouse', 2), (-91, 'Child', 3), (-91, 'Other', 4),
   (-93, 'Cash', 1), (-93, 'Copay', 2), (-93, 'Copay When Over', 3), (-93, 'Payer %', 4), (-93, 'Copay + Payer %', 5), (-93, 'Payer Fixed Amount', 6),
   (-94, 'Initial Treatment Date', 1), (-94, 'Latest Visit Date', 2), (-94, 'Accident Date', 3), (-94, 'Last X-Ray Date', 4),
-  (-117, 'All', 1), (-117, 'Charges Only', 2), (-117, 'Payments Only', 3), (-117, 'Patient Payments Only', 4), (-117, 'Ins Pmts After Trans', 5), (-117, 'Include Details', 6), (-117, 'Include Details(+)', 7), (-117, 'Include Ins Only', 8), (-117, 'Include Ins Only(+)', 9), (-117, 'Include Extended', 10), (-117, 'Include Extended+Details', 11),
+  (-117, 'All', 1), (-117, 'Charges Only', 2), (-117, 'Payments Only', 3), (-117, 'Patient Payments Only', 4), (-117, 'Ins Pmts After Trans', 5), (-117, 'Include Details', 6), (-117, 'Include Details(+)', 7), (-117, 'Include Ins Only', 8), (-117, 'Include Ins Only(+)', 9), (-117, 'Include Extended', 10), (-117, 'Include Extended+Details', 11), (-117, 'Within Payment', 12),
   (-121, 'Onset Date', 1), (-121, 'Initial Treatment Date', 2),
   (-124, 'Employment Related', 1), (-124, 'Auto Accident', 2), (-124, 'Other Accident', 3),
   (-125, 'Not Verified', 1), (-125, 'Verified', 2), (-125, 'Pending', 3);
