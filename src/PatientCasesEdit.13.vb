@@ -76,7 +76,7 @@ Partial Public Class PatientCasesEdit
             Dim r As C1.Win.C1FlexGrid.Row = fgCondition.Rows.Add
             r(0) = a(0)
             r(1) = DateText(a(1)) & " - " & DateText(a(2))
-            r(2) = String.Join(", ", {(sNullToEmpty(a(3)) & " " & DateText(a(4))).Trim, (sNullToEmpty(a(5)) & " " & DateText(a(6))).Trim,
+            r(2) = String.Join(", ", {If(IsDBNull(a(4)), "", sNullToEmpty(a(3)) & " " & DateText(a(4))), If(IsDBNull(a(6)), "", sNullToEmpty(a(5)) & " " & DateText(a(6))),
                                       If(sNullToEmpty(a(7)) = "", "", "Condition Code " & sNullToEmpty(a(7)))}.Where(Function(s) s <> ""))
         Next
     End Sub

@@ -21,6 +21,8 @@ Public Class PatientImagesMockup
         'Add any initialization after the InitializeComponent() call
         txtPatientId.Text = pnPatientId.ToString
         txtImageId.Text = pnImageId.ToString
+        ' libgdiplus paints no 24-bit picture (a JPEG) on screen; a 32-bit copy shows
+        pImage = New Bitmap(pImage)
 
         ' An image larger than the control undocks it and grows that side, so the auto-scrolling
         ' panel can reach the whole image.

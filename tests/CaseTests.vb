@@ -157,6 +157,7 @@ Public Class CaseTests
         Assert.True(pc.SaveForm())
         Assert.Equal(2, Grid(f).Rows.Count)
         Assert.StartsWith(#2/1/2024#.ToShortDateString & " - ", CStr(Grid(f)(1, 1)))
+        Assert.Equal("", CStr(Grid(f)(1, 2)))
         Dim nCondition As Integer = CInt(Grid(f)(1, 0))
         Grid(f).Select(1, 1)
         pc = Opened(Of PatientCaseCondition)(Sub() Press(f, "pbEditCondition"))

@@ -50,6 +50,24 @@ Public Class ImageFormTests
     End Sub
 
     <Fact>
+    Public Sub JpegPictureShowsAtItsOwnSize()
+        ' a JPEG's kind of picture, larger than the window
+        Dim bmp As New Bitmap(1200, 1000, Imaging.PixelFormat.Format24bppRgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.Red)
+        End Using
+        Using f As PatientImagesMockup = Show(New PatientImagesMockup(nPatientId, 0, bmp, "", 0)), shot As New Bitmap(1, 1)
+            Invoke(Ctl(Of TrackBar)(f, "zoomSlider"), "OnScroll", EventArgs.Empty)
+            Application.DoEvents()
+            Dim pic As Control = Ctl(Of Control)(f, "ipPatientPictures")
+            Using g As Graphics = Graphics.FromImage(shot)
+                g.CopyFromScreen(pic.PointToScreen(New Point(50, 100)), Point.Empty, New Size(1, 1))
+            End Using
+            Assert.Equal(Color.Red.ToArgb, shot.GetPixel(0, 0).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavedZoomOverridesTheImageTypeDefault()
         Dim nTypeId As Integer = swglobals.GetKey("image_type", "image_type_id")
         Exec("INSERT INTO image_type (image_type_id, description, file_type, slider_default) VALUES (@p0, 'X-Ray', 'jpg', -2)", nTypeId)

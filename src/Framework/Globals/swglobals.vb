@@ -254,8 +254,8 @@ Namespace Global.melralin.solutions.globals
             End If
             frm.MdiParent = mdi
             frm.StartPosition = FormStartPosition.Manual
-            Dim sz As Size = mdi.ClientSize
-            frm.Location = New Point(Math.Max(0, (sz.Width - frm.Width) \ 2), Math.Max(0, (sz.Height - frm.Height) \ 2))
+            ' placed on Load, once the window has been scaled to its font
+            AddHandler frm.Load, Sub() frm.Location = New Point(Math.Max(0, (mdi.ClientSize.Width - frm.Width) \ 2), Math.Max(0, (mdi.ClientSize.Height - frm.Height) \ 2))
         End Sub
 
         Public Sub CenterMdiWindow(ByVal frm As Form)
