@@ -148,7 +148,7 @@ Public Class PatientImagesMockup
         ' Both actions can run on one click: the narrative file opens and the visit note window
         ' also opens.
         If NarrativePath <> "" Then
-            PatientImagesScan.OpenWithViewer(NarrativePath)
+            OpenWithViewer(NarrativePath)
         End If
         If VisitId > 0 Then
             Dim x As AssociatedNote

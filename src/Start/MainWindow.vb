@@ -102,7 +102,7 @@ Public Class MainWindow
         End If
         ' a scanned or signed PDF goes to the viewer; a picture is read through a stream (libgdiplus ignores MONO_IOMAP)
         If IO.Path.GetExtension(sPath).ToLower = ".pdf" Then
-            PatientImagesScan.OpenWithViewer(sPath)
+            OpenWithViewer(sPath)
             Return
         End If
         ' with no current visit, the narrative is the patient's latest visit's

@@ -258,6 +258,24 @@ Namespace Global.melralin.solutions.globals
             AddHandler frm.Load, Sub() frm.Location = New Point(Math.Max(0, (mdi.ClientSize.Width - frm.Width) \ 2), Math.Max(0, (mdi.ClientSize.Height - frm.Height) \ 2))
         End Sub
 
+        ''' <summary>
+        ''' Opens a document in the desktop's viewer for its type. Mono cannot shell-open a document, so
+        ''' the desktop's opener (xdg-open) is handed the path with forward slashes.
+        ''' </summary>
+        Public Sub OpenWithViewer(ByVal sFile As String)
+            Process.Start(New ProcessStartInfo("xdg-open", """" & sFile.Replace("\", "/") & """") With {.UseShellExecute = False})
+        End Sub
+
+        ''' <summary>
+        ''' Strings.Replace for the card replies, which are read with AppendLine and cut with vbCrLf:
+        ''' AppendLine ends a line with Environment.NewLine, a bare LF under Mono on Linux, so when
+        ''' vbCrLf is taken out, either line end is.
+        ''' </summary>
+        Public Function ReplaceLineEnds(ByVal sText As String, ByVal sFind As String, ByVal sReplacement As String) As String
+            If sFind = vbCrLf Then sText = Strings.Replace(sText, Environment.NewLine, sReplacement)
+            Return Strings.Replace(sText, sFind, sReplacement)
+        End Function
+
         Public Sub CenterMdiWindow(ByVal frm As Form)
             CenterWindowInTab(frm)
         End Sub
