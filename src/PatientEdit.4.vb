@@ -13,6 +13,8 @@ Partial Public Class PatientEdit
         ' the main race is bound only now, so the additional list is shown again without it
         ShowRaces()
         LoadCustomQuestions()
+        ' the preferred contact is kept in the hidden contact_pref box
+        cmbPreferedContact.Text = txtContactPref.Text
 
         bLoadComplete = True
         Return True
@@ -115,6 +117,10 @@ Partial Public Class PatientEdit
     End Sub
 
 #End Region
+
+    Private Sub cmbPreferedContact_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbPreferedContact.SelectedIndexChanged
+        If bLoadComplete Then txtContactPref.Text = cmbPreferedContact.Text
+    End Sub
 
     Private Sub cmbSmsProvider_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSmsProvider.SelectedIndexChanged
 

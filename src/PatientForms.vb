@@ -63,6 +63,7 @@ Public Class PatientForms
         Me.cmbForms.LoadComboBox()
 
         _patientId = PatientId
+        _caseId = gnCurrentCaseId
         bManualSave = True
         ' AxSigPlus1 is created and wired only for pad capture. Every later use of it is reached
         ' only under this same gCaptureSignatureOnScreen = False setting. Its handlers are

@@ -194,4 +194,20 @@ Public Class AppointmentTests
         f.Close()
         Assert.Null(Value("SELECT alert_id FROM employee_alerts WHERE employee_id = 4242 AND alert_id = 7"))
     End Sub
+    <Fact>
+    Public Sub MainWindowOpensCaseAndStaffAlerts()
+        Dim nPatient As Integer = NewPatient()
+        Dim nAlert As Integer = GetKey("case_alerts", "alert_id")
+        Exec("INSERT INTO case_alerts (alert_id, case_id, alert_type_id, description, message_text, occurs) VALUES (@p0, 2, 1, 'Neck re-exam', 'Re-exam the neck', 'Every Time')", nAlert)
+        Exec("INSERT INTO employee_alerts (employee_id, alert_id, alert_type_id, description, message_text) VALUES (@p0, @p1, 1, 'Lab call', 'Call the lab back')", gnEmployeeId, nAlert)
+        Using mw As New MainWindow
+            mw.Show()
+            Invoke(mw, "PatientPicked", nPatient, "Appt, Ann", False, 0)
+            PickIn(mw, "OpenAlert", "Neck re-exam")
+            Assert.Equal("Re-exam the neck", Ctl(Of TextBox)(mw.MdiChildren.OfType(Of AlertViewer).Single, "txtMessage").Text)
+            mw.MdiChildren.OfType(Of AlertViewer).Single.Close()
+            PickIn(mw, "OpenAlert", "Lab call")
+            Assert.Equal("Call the lab back", Ctl(Of TextBox)(mw.MdiChildren.OfType(Of AlertViewer).Single, "txtMessage").Text)
+        End Using
+    End Sub
 End Class

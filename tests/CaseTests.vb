@@ -286,8 +286,10 @@ Public Class CaseTests
         Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "tpKiosk")
         Assert.False(Ctl(Of Control)(f, "txtOutcomeDays1").Enabled)
         Assert.True(Ctl(Of Control)(f, "txtOutcomeDays2").Enabled)
-        Ctl(Of DateTimePicker)(f, "dtpOutcome2After").Checked = False
-        Ctl(Of DateTimePicker)(f, "dtpOutcome2After").Value = #7/2/2024#
+        ' a click on its check box unticks the date
+        Dim dtp As DateTimePicker = Ctl(Of DateTimePicker)(f, "dtpOutcome2After")
+        Draw(dtp, New Drawing.Point(10, dtp.Height \ 2))
+        Assert.False(dtp.Checked)
         Assert.False(Ctl(Of Control)(f, "txtOutcomeDays2").Enabled)
     End Sub
 

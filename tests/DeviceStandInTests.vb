@@ -52,7 +52,10 @@ Public Class DeviceStandInTests
 
     <Fact>
     Public Sub ChosenFormIsFilledAndSignedOnScreen()
-        Dim nFormId As Integer = MakeForm("Consent")
+        ' the case fields are filled from the main window's current case
+        Exec("INSERT INTO cases (patient_id, case_id, case_description, office_id, insurance_id, insur_policy_no, provider_id) VALUES (@p0, 1, 'Back', 1, 1, 'P-77', 1)", nPatientId)
+        swglobals.gnCurrentCaseId = 1
+        Dim nFormId As Integer = MakeForm("Consent", "office_name", "insurance_name", "insur_policy_no", "provider_name")
         Dim sFolder As String = Value("SELECT scan_path FROM system_settings") & "/" & nPatientId
         Dim bOnScreen As Boolean = swglobals.gCaptureSignatureOnScreen
         swglobals.gCaptureSignatureOnScreen = True
@@ -63,7 +66,9 @@ Public Class DeviceStandInTests
                 cmb.SelectedIndex = -1
                 cmb.SelectedIndex = cmb.FindStringExact("Consent " & nFormId)
                 Dim sTemp As String = Directory.GetFiles(sFolder, "consent_temp*.pdf").Single
-                Assert.Equal("Ina Device", CType(PdfReader.Open(sTemp, PdfDocumentOpenMode.Import).AcroForm.Fields("patient_name"), AcroForms.PdfTextField).Text)
+                Dim doc As PdfDocument = PdfReader.Open(sTemp, PdfDocumentOpenMode.Import)
+                Assert.Equal({"Ina Device", "Main Office", "Blue Cross Blue Shield", "P-77", "Pat Provider"},
+                             {"patient_name", "office_name", "insurance_name", "insur_policy_no", "provider_name"}.Select(Function(s) CType(doc.AcroForm.Fields(s), AcroForms.PdfTextField).Text))
                 Press(f, "pbSign")
                 Draw(Ctl(Of Control)(f, "ipMisc1"), New Point(30, 150), New Point(120, 40), New Point(260, 160))
                 Assert.Empty(Answering(Sub() Press(f, "pbSaveSignature")))
@@ -71,6 +76,7 @@ Public Class DeviceStandInTests
             End Using
         Finally
             swglobals.gCaptureSignatureOnScreen = bOnScreen
+            swglobals.gnCurrentCaseId = 0
         End Try
         ' the signed copy has its fields drawn into the page
         Dim sSigned As String = CStr(Value("SELECT image_path FROM patient_images WHERE patient_id = @p0", nPatientId))

@@ -40,11 +40,14 @@ Public Class ImageFormTests
             f.Show()
             Dim cmb As ComboBox = Ctl(Of ComboBox)(f, "cmbImageTypeId")
             cmb.SelectedIndex = cmb.FindStringExact("Photo")
+            ' the Photo type scans at 200 dpi in full colour
+            Assert.True(Ctl(Of RadioButton)(f, "rbQualityMed").Checked)
+            Assert.True(Ctl(Of RadioButton)(f, "rbColorHigh").Checked)
             aOpened = FakeViewer.Opened(Sub() Answering(Sub() Press(f, "pbStartScan"), DialogResult.No))
         End Using
         ' the image type's file type makes a JPEG; kept by no row, and its file is gone
         Assert.Single(aOpened)
-        Assert.EndsWith(".jpg", aOpened(0))
+        Assert.EndsWith(".JPG", aOpened(0))
         Assert.False(File.Exists(aOpened(0)))
         Assert.Null(Value("SELECT image_id FROM patient_images WHERE patient_id = @p0", nPatientId))
     End Sub

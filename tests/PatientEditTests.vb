@@ -58,11 +58,15 @@ Public Class PatientEditTests
         Assert.Equal("White", Ctl(Of ComboBox)(f, "cmbRace").Text)
         Ctl(Of TextBox)(f, "txtCity").Text = "Shelbyville"
         Ctl(Of TextBox)(f, "txtNickName").Text = "Annie"
+        Dim cmbContact As ComboBox = Ctl(Of ComboBox)(f, "cmbPreferedContact")
+        cmbContact.SelectedIndex = cmbContact.FindStringExact("Email")
         Assert.True(f.SaveForm())
         Assert.Equal("Shelbyville", Value("SELECT city FROM patient WHERE patient_id = @p0", n))
         Assert.Equal("Annie", Value("SELECT nick_name FROM patient WHERE patient_id = @p0", n))
         Assert.Equal("(555) 123-4567", Value("SELECT phone_1 FROM patient WHERE patient_id = @p0", n))
         Assert.Equal("White", Value("SELECT race FROM patient WHERE patient_id = @p0", n))
+        Assert.Equal("Email", Value("SELECT contact_pref FROM patient WHERE patient_id = @p0", n))
+        Assert.Equal("Email", Ctl(Of ComboBox)(Open(n), "cmbPreferedContact").Text)
     End Sub
 
     <Fact>
@@ -237,6 +241,25 @@ Public Class PatientEditTests
         Assert.True(nNote > 0)
         Assert.Equal("Patient returns for a recheck.", Value("SELECT misc_note FROM patient_misc_notes WHERE patient_id = @p0 AND case_id = 1 AND note_id = @p1", n, nNote))
         Assert.Equal(Today, CDate(Value("SELECT note_dt FROM patient_misc_notes WHERE patient_id = @p0 AND note_id = @p1", n, nNote)).Date)
+    End Sub
+
+    <Fact>
+    Public Sub MiscNoteWithoutACaseReopensAndSavesBackToItsRow()
+        Dim n As Integer = NewPatient("Nocase")
+        Dim nType As Integer = NoteType()
+        Dim f As New PatientMiscEdit(n, 0, 0, 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cmbReason").SelectedValue = nType
+        Ctl(Of TextBox)(f, "txtMiscNote").Text = "Called about the first visit"
+        Assert.True(f.SaveForm())
+        Dim nNote As Integer = CInt(Ctl(Of TextBox)(f, "txtNoteId").Text)
+        f = New PatientMiscEdit(n, 0, nNote, 0)
+        f.Show()
+        Assert.Equal("Called about the first visit", Ctl(Of TextBox)(f, "txtMiscNote").Text)
+        Ctl(Of TextBox)(f, "txtMiscNote").Text = "Called back"
+        Assert.True(f.SaveForm())
+        Assert.Equal("Called back", Value("SELECT misc_note FROM patient_misc_notes WHERE patient_id = @p0 AND case_id = 0 AND note_id = @p1", n, nNote))
+        Assert.Single(Rows("SELECT note_id FROM patient_misc_notes WHERE patient_id = @p0", n))
     End Sub
 
     <Fact>

@@ -155,6 +155,7 @@ Public Class PaymentTests
         Assert.Equal(New Date(2024, 3, 5), Ctl(Of DateTimePicker)(f, "dtpPaymentDt").Value.Date)
         Using rv As Form = Opened(Of SchedulerShared.ReportViewer)(Sub() Press(f, "btnPrintReceipt"))
             Assert.Equal("Receipt - Payer, Pat", rv.Text)
+            Assert.StartsWith("mailto:pat@example.org?subject=Receipt", FakeViewer.Opened(Sub() Answering(Sub() Invoke(rv, "pbEmail_Click", Nothing, EventArgs.Empty), DialogResult.OK)).Single)
         End Using
         WhileDialogs(Sub() f.Close())
         Assert.True(f.IsDisposed)
@@ -223,6 +224,44 @@ Public Class PaymentTests
             swglobals.gEnablePostProcedureSigning = False
         End Try
         Assert.Equal("10,15 20,15", Rows("SELECT post_treatment_signature FROM visit_biometrics WHERE visit_id = @p0", nVisitId).Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowOpensTheAppointmentsPaymentWithPostSigning()
+        Dim nAppointmentId As Integer = swglobals.GetKey("appointments", "appointment_id")
+        Exec("INSERT INTO appointments (appointment_id, patient_id, case_id, start_dt, subject) VALUES (@p0, @p1, 1, @p2, 'Follow-up')", nAppointmentId, nPatientId, Today)
+        NewVisit(nAppointmentId)
+        swglobals.gEnablePostProcedureSigning = True
+        Try
+            Using mw As New MainWindow
+                mw.Show()
+                Invoke(mw, "PatientPicked", nPatientId, "Payer, Pat", False, 0)
+                PickIn(mw, "OpenAppointmentPayment", "Follow-up")
+                Dim f As PatientPayment = mw.MdiChildren.OfType(Of PatientPayment).Single
+                Assert.Equal(nCptCodeId, CInt(Grid(f, "fgBilledCodes")(1, 0)))
+                Assert.True(Ctl(Of Control)(f, "pbPostSign").Visible)
+            End Using
+        Finally
+            swglobals.gEnablePostProcedureSigning = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowOpensAnUnpaidMembershipBillForWhatIsDue()
+        Dim nMembershipId As Integer = swglobals.GetKey("patient_membership", "patient_membership_id")
+        Exec("INSERT INTO patient_membership (patient_membership_id, patient_id, membership_id, status, visits_left, visits_allowed) VALUES (@p0, @p1, 1, 'Active', 4, 4)", nMembershipId, nPatientId)
+        For Each a As Object() In {New Object() {99, "Paid"}, New Object() {39, "Not Paid"}}
+            Exec("INSERT INTO patient_membership_bill (patient_membership_bill_id, patient_membership_id, amt_due, amt_paid, status) VALUES (@p0, @p1, 99, @p2, @p3)",
+                 swglobals.GetKey("patient_membership_bill", "patient_membership_bill_id"), nMembershipId, a(0), a(1))
+        Next
+        Using mw As New MainWindow
+            mw.Show()
+            Invoke(mw, "PatientPicked", nPatientId, "Payer, Pat", False, 0)
+            Assert.Single(PickIn(mw, "OpenMembershipBill", "Monthly Care Plan"))
+            Dim f As PatientPayment = mw.MdiChildren.OfType(Of PatientPayment).Single
+            Assert.Equal("Monthly Care Plan", Grid(f, "fgBilledCodes")(1, 3))
+            Assert.Equal(60D, CDec(Grid(f, "fgBilledCodes")(1, 5)))
+        End Using
     End Sub
 
     ' a visit today in the test case (of the appointment when not 0) with the test code charged and

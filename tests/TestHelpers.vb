@@ -107,6 +107,24 @@ Friend Module TestHelpers
         Invoke(c, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, aPoints.Last.X, aPoints.Last.Y, 0))
     End Sub
 
+    ' runs the main window's Open item sJob and, in the list it shows, opens the line holding sLine
+    ' (none: the list is closed), answering its messages; returns the list's lines
+    Friend Function PickIn(ByVal mw As MainWindow, ByVal sJob As String, ByVal sLine As String) As List(Of String)
+        Dim aLines As New List(Of String)
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   Dim lb As ListBox = OpenForms().Where(Function(f) f.Modal).SelectMany(Function(f) f.Controls.OfType(Of ListBox)).FirstOrDefault
+                                   If lb Is Nothing OrElse aLines.Count > 0 Then Return
+                                   aLines.AddRange(lb.Items.Cast(Of String))
+                                   lb.SelectedIndex = aLines.FindIndex(Function(s) s.Contains(sLine))
+                                   lb.FindForm.DialogResult = If(lb.SelectedIndex < 0, DialogResult.Cancel, DialogResult.OK)
+                               End Sub
+            t.Start()
+            Answering(Sub() Invoke(mw, sJob), DialogResult.OK)
+        End Using
+        Return aLines
+    End Function
+
     ' runs job and answers its modal dialogs: each message box with answer, each card message with its
     ' second option; returns their texts (a message box's with its caption first when bCaption)
     Friend Function Answering(ByVal job As Action, Optional ByVal answer As DialogResult = DialogResult.Yes, Optional ByVal bCaption As Boolean = False) As List(Of String)
@@ -131,17 +149,17 @@ Friend Module TestHelpers
     End Function
 
     ' a form of the list, described as sName and its id, whose PDF (named sName in lower case) has the
-    ' text field patient_name and the signature field patient_sig; returns its id
-    Friend Function MakeForm(ByVal sName As String) As Integer
+    ' text field patient_name, the signature field patient_sig and the text fields aMore; returns its id
+    Friend Function MakeForm(ByVal sName As String, ByVal ParamArray aMore() As String) As Integer
         Dim nFormId As Integer = GetKey("form_groups_details", "form_id")
         Dim sDir As String = Path.Combine(Path.GetTempPath(), "forms" & nFormId)
         Dim doc As New PdfDocument
         Dim page As PdfPage = doc.AddPage()
         Dim aFields As New PdfArray(doc)
-        For Each sField As String In {"patient_name", "patient_sig"}
+        For Each sField As String In {"patient_name", "patient_sig"}.Concat(aMore)
             Dim w As New PdfDictionary(doc)
             w.Elements("/Subtype") = New PdfName("/Widget")
-            w.Elements("/FT") = New PdfName(If(sField = "patient_name", "/Tx", "/Sig"))
+            w.Elements("/FT") = New PdfName(If(sField = "patient_sig", "/Sig", "/Tx"))
             w.Elements("/T") = New PdfString(sField)
             w.Elements("/DA") = New PdfString("/Helv 12 Tf 0 g")
             w.Elements("/Rect") = New PdfRectangle(New PdfSharp.Drawing.XRect(72, aFields.Elements.Count * 100 + 500, 250, 40))
@@ -174,21 +192,23 @@ Public MustInherit Class FormTests
 End Class
 
 ''' <summary>
-''' The desktop's document opener replaced for the tests: an xdg-open first on PATH that writes each
-''' path it is handed to a list instead of opening a viewer.
+''' The desktop's document opener and mail handler replaced for the tests: an xdg-open and an xdg-email
+''' first on PATH that write each path or link they are handed to a list instead of opening a program.
 ''' </summary>
 Friend NotInheritable Class FakeViewer
 
     Private Shared sList As String
 
-    ''' <summary>Runs the job and returns the paths handed to the viewer meanwhile.</summary>
+    ''' <summary>Runs the job and returns the paths and links handed on meanwhile.</summary>
     Friend Shared Function Opened(ByVal job As Action) As String()
         If sList Is Nothing Then
             Dim sDir As String = Path.Combine(Path.GetTempPath(), "viewer" & Process.GetCurrentProcess.Id)
             Directory.CreateDirectory(sDir)
             sList = Path.Combine(sDir, "opened.txt")
-            File.WriteAllText(Path.Combine(sDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & sList & """" & vbLf)
-            Process.Start("chmod", "+x """ & Path.Combine(sDir, "xdg-open") & """").WaitForExit()
+            For Each sOpener As String In {"xdg-open", "xdg-email"}
+                File.WriteAllText(Path.Combine(sDir, sOpener), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & sList & """" & vbLf)
+                Process.Start("chmod", "+x """ & Path.Combine(sDir, sOpener) & """").WaitForExit()
+            Next
             Environment.SetEnvironmentVariable("PATH", sDir & ":" & Environment.GetEnvironmentVariable("PATH"))
         End If
         File.Delete(sList)

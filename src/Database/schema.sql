@@ -864,17 +864,18 @@ CREATE TABLE form_groups (form_group_id INT PRIMARY KEY, description VARCHAR(100
 CREATE TABLE relationships (relationship_id INT PRIMARY KEY, description VARCHAR(100) COLLATE NOCASE);
 CREATE TABLE patient_sources (source_id INT PRIMARY KEY, description VARCHAR(100) COLLATE NOCASE);
 
-INSERT INTO system_settings (system_id, tax_rate, charges_sort_order, scan_path, scan_logging, misc_patient_id) VALUES (1, 7.25, 'Key', '/tmp/chirowrite/scans', 'N', 1);
+INSERT INTO system_settings (system_id, tax_rate, charges_sort_order, scan_path, scan_logging, misc_patient_id, enable_post_procedure_signing) VALUES (1, 7.25, 'Key', '/tmp/chirowrite/scans', 'N', 1, 'Y');
 INSERT INTO patient (patient_id, first_name, last_name, status) VALUES (1, 'Misc', 'Walk-In', 'Active');
 INSERT INTO post_signature_settings (opening_instructions1, terms_and_agreements1, show_cpt_code, post_message1)
   VALUES ('Please review the procedures below.', 'I agree that these procedures were performed today.', 'Y', 'Thank you.');
 INSERT INTO xcharge_account VALUES (1, NULL, NULL);
 INSERT INTO fee_profiles VALUES (1, 'Standard', 'Y');
+INSERT INTO membership (membership_id, description, fee_profile_id, plan_fee, visits_allowed, bonus_given, treat_as_prepaid, billed_every_period, billed_every_no) VALUES (1, 'Monthly Care Plan', 1, 99, 4, 0, 'N', 'Month', 1);
 INSERT INTO case_type VALUES (1, 'General'), (2, 'Auto Accident'), (3, 'Workers Comp');
 INSERT INTO providers (provider_id, first_name, last_name) VALUES (1, 'Pat', 'Provider');
 INSERT INTO offices VALUES (1, 'Main Office', NULL, 0);
 INSERT INTO note_types VALUES (1, 'General', NULL);
-INSERT INTO image_type VALUES (1, 'Document', 'pdf', NULL), (2, 'Photo', 'jpg', NULL);
+INSERT INTO image_type VALUES (1, 'Document', 'pdf', NULL), (2, 'Photo', 'JPG', NULL);
 INSERT INTO form_groups_details (form_id, form_group_id, description, file_path, image_type_id) VALUES (1, 1, 'Consent to Treatment', 'src\Database\Consent.pdf', 1);
 INSERT INTO visit_type VALUES (1, 'Office Visit');
 INSERT INTO appointment_status VALUES (1, 'Scheduled'), (2, 'Checked In'), (3, 'Completed');

@@ -27,6 +27,8 @@ Public Class MainWindow
         mnuOpen.DropDownItems.Add("New Misc &Note", Nothing, AddressOf NewMiscNote)
         mnuOpen.DropDownItems.Add("Ca&lendar", Nothing, AddressOf OpenCalendar)
         mnuOpen.DropDownItems.Add("Ale&rts...", Nothing, AddressOf OpenAlert)
+        mnuOpen.DropDownItems.Add("Appointment Pa&yment...", Nothing, AddressOf OpenAppointmentPayment)
+        mnuOpen.DropDownItems.Add("Mem&bership Bill Payment...", Nothing, AddressOf OpenMembershipBill)
         mnuOpen.Enabled = False
         ms.Items.AddRange(New ToolStripItem() {mnuPatient, mnuOpen})
         IsMdiContainer = True
@@ -128,9 +130,46 @@ Public Class MainWindow
         ShowChild(New PatientCalendar(Nothing, gnCurrentPatientId, gnCurrentCaseId))
     End Sub
 
+    ''' <summary>
+    ''' The patient's alerts, the alerts of the patient's cases (opened by the negated id) and the
+    ''' signed-in employee's staff alerts (type 2).
+    ''' </summary>
     Private Sub OpenAlert()
-        Dim row() As Object = PickRow("Alerts", "SELECT alert_id, description, status FROM patient_alerts WHERE patient_id = @patient_id ORDER BY alert_id")
-        If row IsNot Nothing Then ShowChild(New AlertViewer(gnCurrentPatientId, intNullToEmpty(row(0)), 1))
+        Dim row() As Object = PickRow("Alerts", "SELECT alert_id, description, status, 'Patient' FROM patient_alerts WHERE patient_id = @patient_id " &
+            "UNION ALL SELECT a.alert_id, a.description, c.case_description, 'Case' FROM case_alerts a, cases c WHERE a.case_id = c.case_id AND c.patient_id = @patient_id " &
+            "UNION ALL SELECT alert_id, description, NULL, 'Staff' FROM employee_alerts WHERE employee_id = @employee_id", Prm("@employee_id", gnEmployeeId))
+        If row Is Nothing Then Return
+        Dim nAlertId As Integer = intNullToEmpty(row(0))
+        Select Case sNullToEmpty(row(3))
+            Case "Case" : ShowChild(New AlertViewer(gnCurrentPatientId, -nAlertId, 1))
+            Case "Staff" : ShowChild(New AlertViewer(gnEmployeeId, nAlertId, 2))
+            Case Else : ShowChild(New AlertViewer(gnCurrentPatientId, nAlertId, 1))
+        End Select
+    End Sub
+
+    ''' <summary>The payment for one of the patient's appointments, with its visit's charges.</summary>
+    Private Sub OpenAppointmentPayment()
+        Dim row() As Object = PickRow("Appointments", "SELECT appointment_id, start_dt, subject, case_id FROM appointments WHERE patient_id = @patient_id ORDER BY start_dt DESC")
+        If row Is Nothing Then Return
+        Dim rf As New PatientPayment(gnCurrentPatientId, intNullToEmpty(row(3)), 0, 0, intNullToEmpty(row(0)), False, False)
+        AddHandler rf.Populate, AddressOf PopulateHistories
+        ShowChild(rf)
+    End Sub
+
+    ' an open transaction history reloads after a payment, as when the history opened it
+    Private Sub PopulateHistories()
+        For Each frm As PatientFeeHistory In MdiChildren.OfType(Of PatientFeeHistory)()
+            frm.Populate()
+        Next
+    End Sub
+
+    ''' <summary>The payment of one of the patient's unpaid membership bills, for what is still due.</summary>
+    Private Sub OpenMembershipBill()
+        Dim row() As Object = PickRow("Membership Bills", "SELECT b.patient_membership_bill_id, m.description, ISNULL(b.amt_due, 0) - ISNULL(b.amt_paid, 0), b.patient_membership_id " &
+            "FROM patient_membership_bill b, patient_membership pm, membership m WHERE b.patient_membership_id = pm.patient_membership_id AND pm.membership_id = m.membership_id " &
+            "AND pm.patient_id = @patient_id AND ISNULL(b.status, '') <> 'Paid' ORDER BY b.patient_membership_bill_id")
+        If row Is Nothing Then Return
+        ShowChild(New PatientPayment(gnCurrentPatientId, intNullToEmpty(row(3)), intNullToEmpty(row(0)), decNullToZero(row(2))))
     End Sub
 
     Private Sub ShowChild(ByVal frm As Form)
@@ -139,10 +178,11 @@ Public Class MainWindow
     End Sub
 
     ''' <summary>
-    ''' Lists the current patient's rows of sSQL (@patient_id) and returns the one picked, or Nothing.
+    ''' Lists the current patient's rows of sSQL (@patient_id, and the other parameters given) and
+    ''' returns the one picked, or Nothing.
     ''' </summary>
-    Private Function PickRow(ByVal sTitle As String, ByVal sSQL As String) As Object()
-        Dim aRows As List(Of Object()) = ReadRows(gDBConnection1, sSQL, Prm("@patient_id", gnCurrentPatientId))
+    Private Function PickRow(ByVal sTitle As String, ByVal sSQL As String, ByVal ParamArray prms() As SqlClient.SqlParameter) As Object()
+        Dim aRows As List(Of Object()) = ReadRows(gDBConnection1, sSQL, prms.Concat({Prm("@patient_id", gnCurrentPatientId)}).ToArray)
         Dim lb As New ListBox
         Dim pbOk As New Button
         Dim n As Integer = -1

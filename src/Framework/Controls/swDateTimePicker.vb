@@ -18,6 +18,7 @@ Namespace Global.melralin.solutions.swWindowControls
         Private _blank As Boolean
         Private _pushing As Boolean
         Private _custom As String
+        Private _checkedBefore As Boolean
 
         Public Property ZTableName As String
         Public Property ZColumnName As String
@@ -45,7 +46,18 @@ Namespace Global.melralin.solutions.swWindowControls
             MyBase.OnValueChanged(e)
         End Sub
 
-        ' checking the box of a blank picker (no ValueChanged for that on Mono) shows today
+        ' a tick or untick by the user raises ValueChanged, as on Windows (Mono raises none); ticking a
+        ' blank picker shows today
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            _checkedBefore = Checked
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            _checkedBefore = Checked
+            MyBase.OnKeyDown(e)
+        End Sub
+
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             MyBase.OnMouseUp(e)
             ShowChecked()
@@ -57,7 +69,9 @@ Namespace Global.melralin.solutions.swWindowControls
         End Sub
 
         Private Sub ShowChecked()
-            If _blank AndAlso ShowCheckBox AndAlso Checked Then Value = Today
+            If Not ShowCheckBox OrElse Checked = _checkedBefore Then Return
+            _checkedBefore = Checked
+            If _blank AndAlso Checked Then Value = Today Else OnValueChanged(EventArgs.Empty)
         End Sub
 
         Private Function ZBoundColumn(ByVal sFormTable As String) As String Implements IswBound.ZBoundColumn

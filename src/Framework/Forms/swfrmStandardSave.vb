@@ -7,7 +7,7 @@ Namespace Global.melralin.solutions.swfrmStandardSave
 
     ''' <summary>
     ''' Base of the editing windows. On load it reads the row of ZTableName whose key columns (the
-    ''' ZIsKey controls) match, or starts a new row when a key is 0 or empty, shows it in every control
+    ''' ZIsKey controls) match, or starts a new row when there is none, shows it in every control
     ''' with a ZColumnName and calls LoadComplete(bNew). Save runs ValidateForm, GetNewKey (new rows),
     ''' SaveBegin, writes the row (unless bManualSave) and SaveComplete.
     ''' </summary>
@@ -145,7 +145,7 @@ Namespace Global.melralin.solutions.swfrmStandardSave
                 _table = myDataset.Tables(ZTableName)
                 aBound.Clear()
                 FindBound(Me, _table)
-                bNew = Not Keys.Any OrElse Keys.Any(AddressOf NoKey)
+                bNew = Not Keys.Any
                 If Not bNew Then
                     Dim aParams As New List(Of SqlParameter)
                     da.SelectCommand.CommandText = "select * from " & ZTableName & KeyWhere(aParams, AddressOf KeyText)

@@ -290,7 +290,8 @@ Namespace Global.SchedulerShared
         ''' <summary>Opens the mail program with the report as the message.</summary>
         Private Sub pbEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pbEmail.Click
             Try
-                Process.Start("mailto:" & sEmailAddress & "?subject=" & Uri.EscapeDataString(Text) & "&body=" & Uri.EscapeDataString(txtReport.Text))
+                ' Mono cannot shell-open a mailto: link, so the desktop's mail handler (xdg-email) is handed it
+                Process.Start(New ProcessStartInfo("xdg-email", """" & "mailto:" & sEmailAddress & "?subject=" & Uri.EscapeDataString(Text) & "&body=" & Uri.EscapeDataString(txtReport.Text) & """") With {.UseShellExecute = False})
             Catch ex As System.ComponentModel.Win32Exception
                 MessageBox.Show("No mail program is set up on this computer.")
             End Try
