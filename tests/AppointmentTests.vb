@@ -194,6 +194,7 @@ Public Class AppointmentTests
         f.Close()
         Assert.Null(Value("SELECT alert_id FROM employee_alerts WHERE employee_id = 4242 AND alert_id = 7"))
     End Sub
+
     <Fact>
     Public Sub MainWindowOpensCaseAndStaffAlerts()
         Dim nPatient As Integer = NewPatient()

@@ -291,7 +291,7 @@ Namespace Global.SchedulerShared
         Private Sub pbEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pbEmail.Click
             Try
                 ' Mono cannot shell-open a mailto: link, so the desktop's mail handler (xdg-email) is handed it
-                Process.Start(New ProcessStartInfo("xdg-email", """" & "mailto:" & sEmailAddress & "?subject=" & Uri.EscapeDataString(Text) & "&body=" & Uri.EscapeDataString(txtReport.Text) & """") With {.UseShellExecute = False})
+                Process.Start(New ProcessStartInfo("xdg-email", """mailto:" & sEmailAddress & "?subject=" & Uri.EscapeDataString(Text) & "&body=" & Uri.EscapeDataString(txtReport.Text) & """") With {.UseShellExecute = False})
             Catch ex As System.ComponentModel.Win32Exception
                 MessageBox.Show("No mail program is set up on this computer.")
             End Try
