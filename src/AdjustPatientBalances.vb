@@ -78,6 +78,11 @@ Partial Public Class AdjustPatientBalances
         ' Put any code here that requires validation prior to running a save function.  Messages added with
         ' AddErrorMessage are displayed back to the user.
 
+        Dim nCalcLevel As Short
+        If Me.txtCalcLevel.Text.Trim <> "" AndAlso Short.TryParse(Me.txtCalcLevel.Text.Trim, nCalcLevel) = False Then
+            Me.AddErrorMessage("Please enter a whole number for the Calculation Level field.")
+        End If
+
         If _PaymentRow Then
             If Me.txtUnusedAmt.Text = "" Then
                 Me.AddErrorMessage("Please enter a value for the Unused Amount field.")
@@ -132,6 +137,13 @@ Partial Public Class AdjustPatientBalances
         Else
             If IsNumeric(Me.txtInsPayments.Text) = False Then
                 Me.AddErrorMessage("Please enter a number for the Insurance Payments Amount field.")
+            End If
+        End If
+        If Me.txtPatDueAmt.Text = "" Then
+            Me.AddErrorMessage("Please enter a value for the Patient Due Amount field.")
+        Else
+            If IsNumeric(Me.txtPatDueAmt.Text) = False Then
+                Me.AddErrorMessage("Please enter a number for the Patient Due Amount field.")
             End If
         End If
 
