@@ -504,7 +504,10 @@ Public Class AdjustPatientBalances2
             If cmbIncludeAlsoCase.Text <> "" Then
                 Dim include_case_id As Integer = CType(aCaseId(cmbIncludeAlsoCase.SelectedIndex), Integer)
                 If include_case_id > 0 Then
+                    Dim nSavedCaseId As Integer = _CaseId
+                    _CaseId = include_case_id
                     RecalcuateCashAccount(include_case_id)
+                    _CaseId = nSavedCaseId
                 End If
             End If
         Else
@@ -1310,8 +1313,9 @@ Public Class AdjustPatientBalances2
             End While
             dr2.Close()
 
-            ' Y is not reset for each unused payment, so each touched payment's claim is
-            ' recalculated once per call. Only the first claim linked to a payment is updated.
+            ' Y is reset for each unused payment, so each touched payment's claim is
+            ' recalculated after every unused payment. Only the first claim linked to a payment is updated.
+            Y = 0
             While Y < aPayments.Count
                 payment_id2 = CType(aPayments(Y), Integer)
                 claim_id = 0
