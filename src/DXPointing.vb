@@ -349,10 +349,11 @@ Public Class DXPointing
             Else
                 AuditData = AuditData & vbCrLf & "CPT Code: " & strCode
             End If
-            If icd1 <> "" Then AuditData = AuditData & icd1
-            If icd2 <> "" Then AuditData = AuditData & ";" & icd2
-            If icd3 <> "" Then AuditData = AuditData & ";" & icd3
-            If icd4 <> "" Then AuditData = AuditData & ";" & icd4
+            Dim Separator As String = " "
+            If icd1 <> "" Then AuditData = AuditData & Separator & icd1 : Separator = ";"
+            If icd2 <> "" Then AuditData = AuditData & Separator & icd2 : Separator = ";"
+            If icd3 <> "" Then AuditData = AuditData & Separator & icd3 : Separator = ";"
+            If icd4 <> "" Then AuditData = AuditData & Separator & icd4
         Loop
         drPointers.Close()
         If AuditData <> "" Then
