@@ -97,7 +97,7 @@ Public Class ExternalDeductibles
             MessageBox.Show("Please select a row before pressing Edit")
             Exit Sub
         Else
-            If CInt(Me.lvExternalDeductibles.Items(Me.lvExternalDeductibles.SelectedIndices(0)).SubItems(0).Text) = 0 Then Exit Sub
+            If CInt(Me.lvExternalDeductibles.Items(Me.lvExternalDeductibles.SelectedIndices(0)).SubItems(1).Text) = 0 Then Exit Sub
             Dim frm As New ExternalDeductibleEdit(_PatientId, _CaseId, CInt(Me.lvExternalDeductibles.Items(Me.lvExternalDeductibles.SelectedIndices(0)).SubItems(0).Text), _
                                                   Me.lvExternalDeductibles.Items(Me.lvExternalDeductibles.SelectedIndices(0)).SubItems(1).Text, _
                                                   CDate(Me.lvExternalDeductibles.Items(Me.lvExternalDeductibles.SelectedIndices(0)).SubItems(2).Text), _
