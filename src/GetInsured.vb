@@ -99,6 +99,7 @@ Public Class GetInsured
         sSql = sSql & sSearch & sOrderBy
 
         reader = ExecuteReader(Melralin.Solutions.globals.swglobals.gDBConnection1, CommandType.Text, sSql)
+        Try
         While reader.Read
 
             ' Column 0 holds the id and has zero width. btnSelect_Click reads it back from
@@ -155,7 +156,9 @@ Public Class GetInsured
 
         End While
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
     End Sub
 
