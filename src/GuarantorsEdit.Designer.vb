@@ -581,6 +581,7 @@ Partial Class GuarantorsEdit
         Me.TabPage1.Controls.Add(Me.lblZip)
         Me.TabPage1.Controls.Add(Me.lblState)
         Me.TabPage1.Controls.Add(Me.txtZip)
+        Me.TabPage1.Controls.Add(Me.SwCheckBox1)
         Me.TabPage1.Location = New System.Drawing.Point(4, 27)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
