@@ -35,7 +35,7 @@ Partial Public Class PatientCalendar
             If Not _VisitDates Is Nothing Then
                 If _VisitDates.Length > 0 Then
                     Me.C1Calendar1.CalendarInfo.FirstDate = FirstDate
-                    Me.C1Calendar1.CalendarInfo.LastDate = DateAndTime.Today.AddMonths(-4)
+                    Me.C1Calendar1.CalendarInfo.LastDate = LastDate
                     Me.C1Calendar1.BoldedDates = _VisitDates
                 End If
             End If
@@ -52,6 +52,7 @@ Partial Public Class PatientCalendar
 		Dim sSQLString As String
 		dtLastDate = Nothing
 		FirstDate = Nothing
+		LastDate = Now
 		' Cleared on each reload so the types line up again with the new date list.
 		_VisitType.Clear()
 		sSQLString = "SELECT DISTINCT start_dt, 1 FROM appointments "
@@ -72,6 +73,7 @@ Partial Public Class PatientCalendar
                 VisitDates.Add(dtNullToEmpty(dtReader("start_dt")).Date)
                 _VisitType.Add(3)
             End If
+            If dtNullToEmpty(dtReader(0)) > LastDate Then LastDate = dtNullToEmpty(dtReader(0))
             If dtNullToEmpty(dtReader(0)) < FirstDate Then FirstDate = dtNullToEmpty(dtReader(0))
             iValue = iValue + 1
 			dtLastDate = dtNullToEmpty(dtReader("start_dt"))
@@ -98,6 +100,7 @@ Partial Public Class PatientCalendar
 				VisitDates.Add(dtNullToEmpty(dtReader("visit_date")))
 				_VisitType.Add(intNullToEmpty(dtReader(1)))
 			End If
+			If dtNullToEmpty(dtReader(0)) > LastDate Then LastDate = dtNullToEmpty(dtReader(0))
 			If dtNullToEmpty(dtReader(0)) < FirstDate Then FirstDate = dtNullToEmpty(dtReader(0))
 			iValue = iValue + 1
 			dtLastDate = dtNullToEmpty(dtReader("visit_date"))
@@ -144,8 +147,10 @@ Partial Public Class PatientCalendar
         _VisitDates = GetVisitDates()
             If Not _VisitDates Is Nothing Then
                 Me.C1Calendar1.CalendarInfo.FirstDate = FirstDate
-                Me.C1Calendar1.CalendarInfo.LastDate = Today.AddMonths(-4)
+                Me.C1Calendar1.CalendarInfo.LastDate = LastDate
                 Me.C1Calendar1.BoldedDates = _VisitDates
+            Else
+                Me.C1Calendar1.BoldedDates = New DateTime() {}
             End If
     End Sub
 End Class
