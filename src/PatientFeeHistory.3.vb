@@ -272,7 +272,7 @@ Partial Public Class PatientFeeHistory
     Private Sub pbPrintAllReceipt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbPrintAllReceipt.Click
         Dim rv As ReportViewer
 
-        If fgFeeHistory(fgFeeHistory.Row, "FeeProfileId") = -1 Then
+        If fgFeeHistory.Row > 0 AndAlso fgFeeHistory(fgFeeHistory.Row, "FeeProfileId") = -1 Then
             MessageBox.Show("Please select a row that is not an insurance payment to print a receipt.")
             Exit Sub
         End If
