@@ -67,10 +67,10 @@ Partial Public Class PatientFeeHistory
                                 ' prepaid credit, with no units, and with both a TransactionId and
                                 ' a Total.
                                 If Not rRow("Description") = "Payment - Cash" And Not rRow("Description") = "Payment - Check" And Not rRow("Description") = "Payment - WriteOff" And Not rRow("Description") = "Payment - Prepaid Credit" And Not rRow("Description") = "Return - Cash" And Not rRow("Description") = "Return - Check" And Not rRow("Description") = "Return - WriteOff" And Not rRow("Description") = "Return - Prepaid Credit" And rRow("Payment_Id") = PaymentId And rRow("Units") = Nothing And Not rRow("TransactionId") = Nothing And Not rRow("Total") = Nothing Then
-                                    Dim dAmount As Decimal = rRow("total")
                                     ' A total whose text contains "Patient" is never sent to the
                                     ' processor.
                                     If (Not rRow("total").ToString.Contains("Patient")) Then
+                                        Dim dAmount As Decimal = rRow("total")
                                         'Void or return
 
                                         ReverseTransaction(rRow("total"), gnEmployeeId.ToString, gnEmployeeId.ToString, rRow("TransactionId"), rRow("colDate"), rRow("Description"))
@@ -145,7 +145,7 @@ Partial Public Class PatientFeeHistory
                     Next
 
                     ' The card reversals and the per-row membership, bill and stock updates above
-                    ' have already run by this point. An exception here is swallowed,
+                    ' have already run by this point. An exception here is reported,
                     ' bPerformedReversal stays False, and Populate still reloads the grid.
                     Try
                         sSql = "update patient_payment set reversed = 'Y', reversal_dt = dbo.offsetdate(" & gTimeOffset.ToString & ") where patient_id = " & _PatientId.ToString & " and payment_id = " & PaymentId & " "
@@ -167,6 +167,7 @@ Partial Public Class PatientFeeHistory
                         AuditInsert(ZScreenId, _PatientId, gnCurrentCaseId, gnCurrentVisitId, "Reverse Transaction", input, "Payments", "", "D")
                         bPerformedReversal = True
                     Catch ex As Exception
+                        MessageBox.Show("The transaction could not be marked as reversed: " & ex.Message)
                     End Try
                     Call Populate()
 
@@ -206,7 +207,6 @@ Partial Public Class PatientFeeHistory
             ' Only reversed rows whose Code is empty are shaded.
             If rRow("reversed") = "Y" And rRow("Code") = "" Then
 
-                Text &= rRow("reversed").ToString & " " & rRow.Index.ToString & ", "
                 rRow.Style.BackColor = Color.Pink
             End If
 
@@ -330,6 +330,10 @@ Partial Public Class PatientFeeHistory
     End Sub
 
     Private Sub miReturnItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miReturnItem.Click
+        If fgFeeHistory.Row <= 0 Then
+            MessageBox.Show("Please select a row before trying to Return an item.")
+            Return
+        End If
         ' Claim-generated payments cannot have items returned.
         If fgFeeHistory.Item(fgFeeHistory.Row, "ClaimGenerated") = "Y" Then
             MessageBox.Show("This transaction has already been generated to a claim and cannot be returned.  You must remove the claim to return items in this transaction.")
