@@ -44,7 +44,7 @@ Partial Public Class PatientFeeHistory
             DistrTransCode = sNullToEmpty(iDr.Item("trans_code"))
             DistrTransfer = sNullToEmpty(iDr.Item("transfer_to"))
             ' Ordinal 3 is trans_amt in the select list. Keep the two in step.
-            Amount = decNullToZero(iDr.GetDecimal(3))
+            Amount = decNullToZero(iDr.Item(3))
 
             ' Grid rows are added only for the "Within Payment" order. These rows carry Payment_Id
             ' 0 and show the raw trans code.
@@ -61,7 +61,7 @@ Partial Public Class PatientFeeHistory
                     Me.fgFeeHistory.GetCellRange(rowH.Index, 3, rowH.Index, 5).Data = DistrTransCode
                 End If
                 Me.fgFeeHistory.MergedRanges.Add(Me.fgFeeHistory.GetCellRange(rowH.Index, 3, rowH.Index, 5))
-                rowH("total") = decNullToZero(iDr.GetDecimal(3))
+                rowH("total") = Amount
                 rowH("Payment_Id") = 0
                 rowH.Style = Me.fgFeeHistory.Styles("InsPaymentRow")
             End If
@@ -454,7 +454,7 @@ Partial Public Class PatientFeeHistory
             DistrTransCode = TranslateTransCode(sNullToEmpty(iDr.Item("trans_code")))
             DistrTransfer = sNullToEmpty(iDr.Item("transfer_to"))
             ' Ordinal 3 is trans_amt. Reordering the select list changes which column this reads.
-            Amount = decNullToZero(iDr.GetDecimal(3))
+            Amount = decNullToZero(iDr.Item(3))
 
             rowH = Me.fgFeeHistory.Rows.Add
             rowH.AllowMerging = True
@@ -475,7 +475,7 @@ Partial Public Class PatientFeeHistory
                 Me.fgFeeHistory.GetCellRange(rowH.Index, 3, rowH.Index, 5).Data = DistrTransCode
             End If
             Me.fgFeeHistory.MergedRanges.Add(Me.fgFeeHistory.GetCellRange(rowH.Index, 3, rowH.Index, 5))
-            rowH("total") = decNullToZero(iDr.GetDecimal(3))
+            rowH("total") = Amount
             ' On these rows Payment_Id holds insurance_payment_distrib_id, not a payment id. Rows
             ' added by GetPaymentTransactions use 0 instead.
             rowH("Payment_Id") = intNullToEmpty(iDr.Item("insurance_payment_distrib_id"))
