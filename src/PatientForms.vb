@@ -205,7 +205,7 @@ Public Class PatientForms
                 CType(doc.AcroForm.Fields("date"), PDFTech.PDFEdit).Text = Today.ToShortDateString
             End If
             If Not doc.AcroForm.Fields("date_time") Is Nothing Then
-                CType(doc.AcroForm.Fields("date_time"), PDFTech.PDFEdit).Text = Today.ToShortDateString + " " + Today.ToShortTimeString
+                CType(doc.AcroForm.Fields("date_time"), PDFTech.PDFEdit).Text = Now.ToShortDateString + " " + Now.ToShortTimeString
             End If
             If Not doc.AcroForm.Fields("day_of_month") Is Nothing Then
                 CType(doc.AcroForm.Fields("day_of_month"), PDFTech.PDFEdit).Text = Today.Day.ToString
@@ -415,12 +415,13 @@ Public Class PatientForms
         End If
         sSQL = sSQL & ") end"
 
-        ' A database error is shown in a message box and swallowed. Callers then go on to clear
-        ' the viewer, delete the temp file and close.
+        ' A database error is shown in a message box and then rethrown, so callers stop before
+        ' clearing the viewer, deleting the temp file and closing.
         Try
             dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL)
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+            Throw
         End Try
 
     End Sub
@@ -512,6 +513,7 @@ Public Class PatientForms
         ' The captured image is stretched to the field box without keeping its aspect ratio. A 167
         ' by 50 pad image drawn into a 200 by 40 box is widened by about 1.2 and flattened to 0.8.
         ' Convert.ToInt32 rounds halves to even, so a width of 150.5 becomes 150.
+        If Not page Is Nothing Then
         bitMapImage = New Bitmap(System.Convert.ToInt32(sigWidth), System.Convert.ToInt32(sigHeight))
 
         Using graphicImage As Graphics = Graphics.FromImage(bitMapImage)
@@ -534,6 +536,7 @@ Public Class PatientForms
         ' page is the owner page of patient_sig, so the signature lands on the page holding that
         ' field.
         page.Body.AddImage(pdfimage, xDimOffset, yDimOffset)
+        End If
 
         If Not doc.AcroForm.Fields("provider_sig") Is Nothing Then
             ' Use the same image (no need to have a blank bitmap) to burn in the SIG-Expilcit seal
@@ -584,10 +587,11 @@ Public Class PatientForms
         ' Flattening turns the filled fields into page content of the stored file, so the values
         ' can no longer be edited as form fields.
         doc.AcroForm.FlattenFormFields = True
-        ' A failed save is only queued through AddErrorMessage. SaveSignature still inserts the
+        ' A failed save is queued through AddErrorMessage and raised, so SaveSignature inserts no
         ' patient_images row pointing at this path.
         If doc.Save() = False Then
             AddErrorMessage(doc.Error)
+            Throw New System.IO.IOException(Convert.ToString(doc.Error))
         End If
 
     End Sub
@@ -710,6 +714,16 @@ Public Class PatientForms
     Dim SignatureLCDHeight As Short
     Dim bUsingLCDScreen As Boolean
 
+    <DllImport("gdi32.dll")> _
+    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+    End Function
+
+    Private Sub ReleaseLCDBitmaps()
+        For Each h As IntPtr In New IntPtr() {sign, ok, clear, please}
+            If h <> IntPtr.Zero Then DeleteObject(h)
+        Next
+    End Sub
+
     Private Sub InitSignaturePad()
 
         ' The tablet is connected only long enough to read its model number and LCD size. A model
@@ -789,10 +803,15 @@ Public Class PatientForms
         ClearBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\CLEAR.bmp")
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
+        ReleaseLCDBitmaps()
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button
         clear = ClearBMP.GetHbitmap() 'create Image of Clear Button
         please = PleaseBMP.GetHbitmap() 'create Image of Please Sign Here 
+        SigBMP.Dispose()
+        OkBMP.Dispose()
+        ClearBMP.Dispose()
+        PleaseBMP.Dispose()
         AxSigPlus1.TabletState = 1  'Connect to Signature Tablet
         AxSigPlus1.LCDCaptureMode = 2
 
@@ -922,10 +941,15 @@ Public Class PatientForms
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
 
+        ReleaseLCDBitmaps()
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button
         clear = ClearBMP.GetHbitmap() 'create Image of Clear Button
         please = PleaseBMP.GetHbitmap() 'create Image of Please Sign Here 
+        SigBMP.Dispose()
+        OkBMP.Dispose()
+        ClearBMP.Dispose()
+        PleaseBMP.Dispose()
         AxSigPlus1.TabletState = 1  'Connect to Signature Tablet
         AxSigPlus1.LCDCaptureMode = 2
 
@@ -1035,11 +1059,16 @@ Public Class PatientForms
         ClearBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\CLEAR.bmp")
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
+        ReleaseLCDBitmaps()
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
 
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button
         clear = ClearBMP.GetHbitmap() 'create Image of Clear Button
         please = PleaseBMP.GetHbitmap() 'create Image of Please Sign Here 
+        SigBMP.Dispose()
+        OkBMP.Dispose()
+        ClearBMP.Dispose()
+        PleaseBMP.Dispose()
         AxSigPlus1.TabletState = 1  'Connect to Signature Tablet
         AxSigPlus1.LCDCaptureMode = 2
 
