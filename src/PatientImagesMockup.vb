@@ -85,9 +85,11 @@ Public Class PatientImagesMockup
 
     Public Function PictureBoxZoom(ByVal img As Image, ByVal size As Single) As Image
         ' Convert.ToInt32 rounds to the nearest integer, so 0.1 of a 25 px side gives 2 px.
-        Dim bm As New Bitmap(img, Convert.ToInt32(img.Width * size), Convert.ToInt32(img.Height * size))
-        Dim gr As Graphics = Graphics.FromImage(bm)
-        gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Dim bm As New Bitmap(Convert.ToInt32(img.Width * size), Convert.ToInt32(img.Height * size))
+        Using gr As Graphics = Graphics.FromImage(bm)
+            gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            gr.DrawImage(img, 0, 0, bm.Width, bm.Height)
+        End Using
         Return bm
     End Function
 
@@ -101,6 +103,7 @@ Public Class PatientImagesMockup
     ''' </summary>
     Private Sub AdjustImage()
         If zoomSlider.Value > 0 Then
+            Dim oldImage As Image = swInkPicture.Image
             If zoomSlider.Value = 6 Then
                 swInkPicture.Image = imgOriginal
             ElseIf zoomSlider.Value > 6 Then 'zoom in
@@ -124,11 +127,15 @@ Public Class PatientImagesMockup
                     swInkPicture.Image = PictureBoxZoom(imgOriginal, 0.1)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot imgOriginal AndAlso oldImage IsNot swInkPicture.Image Then
+                oldImage.Dispose()
+            End If
             ' When the scaled image fits, the control fills the panel again. Otherwise only the
             ' overflowing side is grown so Panel1 can scroll.
             If swInkPicture.Image.Height <= Panel1.Height And swInkPicture.Image.Width <= Panel1.Width Then
                 swInkPicture.Dock = DockStyle.Fill
                 ipPatientPictures.Size = New System.Drawing.Size(Panel1.Width, Panel1.Height)
+                ipPatientPictures.Dock = DockStyle.Fill
             Else
                 If swInkPicture.Image.Width > Panel1.Width Then
                     ipPatientPictures.Dock = DockStyle.None
