@@ -501,12 +501,15 @@ Partial Public Class PatientImagesScan
                                     Case AcquireModalState.ImageAcquired
                                         device.AcquiredImages.Item(device.AcquiredImages.Count - 1).Save(FileName)
                                         count = count + 1
-                                    ' In this loop these states do nothing and leave the device
-                                    ' open, because the outer loop closes and reopens the device
-                                    ' itself after each batch.
+                                    ' In this loop a completed batch does nothing and leaves the
+                                    ' device open, because the outer loop closes and reopens the
+                                    ' device itself after each batch. An error or cancel ends
+                                    ' all batches.
                                     Case AcquireModalState.MultipleTransfersCompleted
                                     Case AcquireModalState.AcquireError
+                                        Exit While
                                     Case AcquireModalState.AcquireCanceled
+                                        Exit While
                                 End Select
 
                             Loop
@@ -1134,8 +1137,8 @@ Partial Public Class PatientImagesScan
     ''' </summary>
     Private Sub SaveScanToDB(ByVal ScanFile As String)
         Dim lcQuery As String
-        lcQuery = "declare @nMaxId  int, @nSeqNo int "
-        lcQuery &= " select @nMaxId = max(image_id), @nSeqNo = max(sequence_no) from patient_images "
+        lcQuery = "set xact_abort on begin tran declare @nMaxId  int, @nSeqNo int "
+        lcQuery &= " select @nMaxId = max(image_id), @nSeqNo = max(sequence_no) from patient_images with (updlock, holdlock) "
         ' In T-SQL, a MAX over no rows returns NULL. These checks turn NULL into 0 so that the
         ' additions below give 1.
         lcQuery &= " if @nMaxId is null select @nMaxId = 0 if @nSeqNo is null select @nSeqNo = 0 "
@@ -1154,7 +1157,7 @@ Partial Public Class PatientImagesScan
         Else
             lcQuery &= "null"
         End If
-        lcQuery &= ")"
+        lcQuery &= ") commit tran"
         Try
             dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, lcQuery)
         Catch ex As Exception
@@ -1231,8 +1234,8 @@ Partial Public Class PatientImagesScan
                 drRet = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, lcQuery)
                 If drRet.Read Then
                     lcType = swglobals.sNullToEmpty(drRet("file_type")).Trim
-                    drRet.Close()
                 End If
+                drRet.Close()
 
                 ' An empty or missing file_type keeps the FileType set by an earlier selection; it
                 ' is not reset to ".pdf". A non-empty one forces Easy mode, because FileType and
