@@ -120,8 +120,13 @@ Public Class PatientMiscEdit
       ' This function is called at the beginning of the save process
       ' Developer.  Use this opportunity to set relations.
 
-      AuditBeforeDescription = "Add Misc Note"
-      AuditAfterDescription = "Add Misc Note: " & dtpNoteDate.Value.ToShortDateString
+      If Me.bNew Then
+         AuditBeforeDescription = "Add Misc Note"
+         AuditAfterDescription = "Add Misc Note: " & dtpNoteDate.Value.ToShortDateString
+      Else
+         AuditBeforeDescription = "Edit Misc Note"
+         AuditAfterDescription = "Edit Misc Note: " & dtpNoteDate.Value.ToShortDateString
+      End If
 
 
       Return True
