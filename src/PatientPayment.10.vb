@@ -26,6 +26,7 @@ Partial Public Class PatientPayment
         ' CaseId is read back by the combo's SelectedIndex, so its order must match the items
         ' added below.
         CaseId.Clear()
+        InsuranceId.Clear()
 
         'load it with the available cases
         Dim counter As Integer = 0
@@ -208,9 +209,10 @@ Partial Public Class PatientPayment
                 'add a year to the deductible start date
                 dt = Now
                 If dt.Date >= _DeductibleStartDt.AddYears(1) Then
-                    ' This moves the start date to the same month and day in the current year. It
+                    ' This moves the start date to the latest same month and day not after today. It
                     ' is written back to the case so later loads see the new start.
                     _DeductibleStartDt = _DeductibleStartDt.AddYears(Now.Date.Year - _DeductibleStartDt.Year)
+                    If _DeductibleStartDt > Now.Date Then _DeductibleStartDt = _DeductibleStartDt.AddYears(-1)
                     sSQL = "update cases set deductible_start_dt = '" & _
                             _DeductibleStartDt.ToString("u").Substring(0, 10) & "' where patient_id = " & _
                             _PatientId.ToString & " and case_id = " & _
@@ -270,7 +272,7 @@ Partial Public Class PatientPayment
 
         'Fixing defect 552
         If gEnableMultiOffice Then
-            cmbOffice.SelectedValue = CType(_CaseOfficeId = gSystemOfficeId, Boolean)
+            cmbOffice.SelectedValue = If(_CaseOfficeId > 0, _CaseOfficeId, gSystemOfficeId)
         Else
             ' While bLoading is still set, the current office selection is left as it is.
             If Not bLoading Then
@@ -311,8 +313,8 @@ Partial Public Class PatientPayment
         dr.Close()
 
         'case 
-        If apptCaseId > 0 Then
-            cmbCases.SelectedValue = apptCaseId
+        If apptCaseId > 0 AndAlso CaseId.IndexOf(apptCaseId) >= 0 Then
+            cmbCases.SelectedIndex = CaseId.IndexOf(apptCaseId)
         End If
         'Fee profile 
         If FeeProfileId > 0 Then
@@ -336,7 +338,9 @@ Partial Public Class PatientPayment
             End If
         End If
         'payment date 
-        dtpPaymentDt.Value = PaymentDate.Date
+        If Not PaymentDate = Date.MinValue Then
+            dtpPaymentDt.Value = PaymentDate.Date
+        End If
 
         'Disable Fields
         cmbCases.Enabled = False
