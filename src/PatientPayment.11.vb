@@ -311,7 +311,7 @@ Partial Public Class PatientPayment
 
         ' Row 0 is the header, so a value above 0 means a payment row is selected.
         If fgPayments.Row > 0 Then
-            If fgPayments.Rows.Count = 1 Then
+            If fgPayments.Rows.Count = 2 Then
                 fgPayments.Item(1, 1) = ""
                 fgPayments.Item(1, 0) = ""
                 fgPayments.Item(1, "checknumber") = ""
