@@ -33,6 +33,8 @@ Partial Public Class PatientPayment
       Else
 
          If fgAvailable.Row <= 0 Then
+            DebugString = ""
+            ScannedNumber = ""
             Exit Sub
          End If
 
@@ -83,6 +85,7 @@ Partial Public Class PatientPayment
 
             ' Only a taxable flag of "Y" adds tax. A fee of 40.00 at a rate of 0.07 adds 2.80, for
             ' a total of 42.80.
+            lTaxAmt = 0
             If CStr(fgBilledCodes(thisRow.Index, 6)) = "Y" Then
                lTaxAmt = Round(lTotalCharge * _TaxRate, 2)
             End If
@@ -158,7 +161,9 @@ Partial Public Class PatientPayment
    Private Sub btnShowCode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowCode.Click
 
       MessageBox.Show("Complete Scan Ascii Charactes: " & DebugString)
-      MessageBox.Show("Complete Scan: " & ScannedNumber.Substring(1, ScannedNumber.Length - 1))
+      If ScannedNumber <> "" Then
+         MessageBox.Show("Complete Scan: " & ScannedNumber.Substring(1, ScannedNumber.Length - 1))
+      End If
       Me.Close()
 
 
