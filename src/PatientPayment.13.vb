@@ -145,15 +145,15 @@ Partial Public Class PatientPayment
             icd3 = GetICDCode(intNullToEmpty(dr("icd_3")))
             icd4 = GetICDCode(intNullToEmpty(dr("icd_4")))
 
-            ' Each charge goes on its own line. The first pointer follows the CPT code with no
-            ' separator, and later ones are joined with ";".
+            ' Each charge goes on its own line. The first pointer follows the CPT code after a
+            ' space, and later ones are joined with ";".
             If sTmp = "" Then sTmp = "CPT Code: " + sCptCode Else sTmp = sTmp + vbCrLf + "CPT Code: " + sCptCode
 
-            If icd1 <> "0" Then sTmp = sTmp + icd1
-
-            If icd2 <> "0" Then sTmp = sTmp + ";" + icd2
-            If icd3 <> "0" Then sTmp = sTmp + ";" + icd3
-            If icd4 <> "0" Then sTmp = sTmp + ";" + icd4
+            Dim Separator As String = " "
+            If icd1 <> "" Then sTmp = sTmp + Separator + icd1 : Separator = ";"
+            If icd2 <> "" Then sTmp = sTmp + Separator + icd2 : Separator = ";"
+            If icd3 <> "" Then sTmp = sTmp + Separator + icd3 : Separator = ";"
+            If icd4 <> "" Then sTmp = sTmp + Separator + icd4
 
 
         End While
