@@ -132,9 +132,6 @@ Partial Public Class PatientPayment
 
     Private Sub AddMembershipCharge(ByVal patientMembershipId As Integer)
 
-        ' Returns with no membership line and no totals when fgAvailable has no data row selected.
-        If fgAvailable.Row <= 0 Then Exit Sub
-
         RemoveBlankRowFromGrid()
 
         Dim rw As Row
