@@ -69,6 +69,12 @@ Partial Public Class PatientPayment
             ' The tests below run on every row, including rows whose description was just
             ' replaced by the processor's account type.
             For Each r As Row In fgPayments.Rows
+                auditChangesPayments.Length = 0
+                auditChangesPaymentsResponse.Length = 0
+                auditChangesPaymentsXCTransactionID.Length = 0
+                auditChangesPaymentsAccount.Length = 0
+                auditChangesPaymentsAccountType.Length = 0
+                auditChangesPaymentsAmount.Length = 0
                 ' A row whose colResult already reads exactly "SUCCESS" is not sent to the
                 ' card link again. This is what stops a second save, after a partial approval
                 ' or a decline dialog, from charging a card that was already approved.
@@ -193,17 +199,25 @@ Partial Public Class PatientPayment
                                         XC_eXpressLink(Me.Handle, localXMLFile, DebitResponse)
                                     End If
 
+                                    xDebitAuth = XmlReader.Create(New IO.StringReader(DebitResponse.ToString()))
+                                    xDebitAuth.ReadToFollowing("RESULT")
+                                    r.Item("colResult") = Replace(xDebitAuth.ReadElementContentAsString, vbCrLf, "")
+                                    If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
+                                        Force = False
+                                        Exit Function
+                                    End If
                                     DebitTransactionResultSeverity = "SUCCESS"
+                                    xDebitAuth = XmlReader.Create(New IO.StringReader(DebitResponse.ToString()))
 
                                     xDebitAuth.ReadToFollowing("APPROVALCODE")
                                     ApprovalCode = xDebitAuth.ReadElementContentAsString
-                                    r.Item("colApprovalCode") = xDebitAuth.ReadElementContentAsString
+                                    r.Item("colApprovalCode") = ApprovalCode
                                     r.Item("colApprovalCode") = Replace(r.Item("colApprovalCode"), vbCrLf, "")
 
                                     xDebitAuth = XmlReader.Create(New IO.StringReader(DebitResponse.ToString()))
                                     xDebitAuth.ReadToFollowing("XCTRANSACTIONID")
                                     DebitPaymentMessageNumber = xDebitAuth.ReadElementContentAsString
-                                    r.Item("colTransactionId") = xDebitAuth.ReadElementContentAsString
+                                    r.Item("colTransactionId") = DebitPaymentMessageNumber
                                     r.Item("colTransactionId") = Replace(r.Item("colTransactionId"), vbCrLf, "")
 
 
@@ -226,10 +240,8 @@ Partial Public Class PatientPayment
                                     ' next save, asks again instead of forcing automatically.
                                     Force = False
                                     DebitTransactionResultSeverity = ""
-                                    ' Exit For ends the row loop. Rows after this one are
-                                    ' neither charged nor added to the totals in this pass,
-                                    ' and flow goes on to the totals and SavePayment.
-                                    Exit For
+                                    ' Flow goes on to the totals for this row and then to
+                                    ' the rows after it.
                                 Else
                                     Exit Function
                                 End If
@@ -356,17 +368,25 @@ Partial Public Class PatientPayment
                                         XC_eXpressLink(Me.Handle, localXMLFile, CreditResponse)
                                     End If
 
+                                    xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
+                                    xCreditAuth.ReadToFollowing("RESULT")
+                                    r.Item("colResult") = Replace(xCreditAuth.ReadElementContentAsString, vbCrLf, "")
+                                    If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
+                                        Force = False
+                                        Exit Function
+                                    End If
                                     CreditTransactionResultSeverity = "SUCCESS"
+                                    xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
 
                                     xCreditAuth.ReadToFollowing("APPROVALCODE")
                                     ApprovalCode = xCreditAuth.ReadElementContentAsString
-                                    r.Item("colApprovalCode") = xCreditAuth.ReadElementContentAsString
+                                    r.Item("colApprovalCode") = ApprovalCode
                                     r.Item("colApprovalCode") = Replace(r.Item("colApprovalCode"), vbCrLf, "")
 
                                     xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
                                     xCreditAuth.ReadToFollowing("XCTRANSACTIONID")
                                     CreditPaymentMessageNumber = xCreditAuth.ReadElementContentAsString
-                                    r.Item("colTransactionId") = xCreditAuth.ReadElementContentAsString
+                                    r.Item("colTransactionId") = CreditPaymentMessageNumber
                                     r.Item("colTransactionId") = Replace(r.Item("colTransactionId"), vbCrLf, "")
 
                                     xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
@@ -386,7 +406,6 @@ Partial Public Class PatientPayment
                                     xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
                                     Force = False
                                     CreditTransactionResultSeverity = ""
-                                    Exit For
 
                                 Else
                                     Exit Function
@@ -553,17 +572,25 @@ Partial Public Class PatientPayment
                                                 XC_eXpressLink(Me.Handle, localXMLFile, SavedCardResponse)
                                             End If
 
+                                            xSavedAuth = XmlReader.Create(New IO.StringReader(SavedCardResponse.ToString()))
+                                            xSavedAuth.ReadToFollowing("RESULT")
+                                            r.Item("colResult") = Replace(xSavedAuth.ReadElementContentAsString, vbCrLf, "")
+                                            If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
+                                                Force = False
+                                                Exit Function
+                                            End If
                                             SavedCardTransactionResultSeverity = "SUCCESS"
+                                            xSavedAuth = XmlReader.Create(New IO.StringReader(SavedCardResponse.ToString()))
 
                                             xSavedAuth.ReadToFollowing("APPROVALCODE")
                                             ApprovalCode = xSavedAuth.ReadElementContentAsString
-                                            r.Item("colApprovalCode") = xSavedAuth.ReadElementContentAsString
+                                            r.Item("colApprovalCode") = ApprovalCode
                                             r.Item("colApprovalCode") = Replace(r.Item("colApprovalCode"), vbCrLf, "")
 
                                             xSavedAuth = XmlReader.Create(New IO.StringReader(SavedCardResponse.ToString()))
                                             xSavedAuth.ReadToFollowing("XCTRANSACTIONID")
                                             SavedPaymentMessageNumber = xSavedAuth.ReadElementContentAsString
-                                            r.Item("colTransactionId") = xSavedAuth.ReadElementContentAsString
+                                            r.Item("colTransactionId") = SavedPaymentMessageNumber
                                             r.Item("colTransactionId") = Replace(r.Item("colTransactionId"), vbCrLf, "")
 
 
@@ -584,7 +611,6 @@ Partial Public Class PatientPayment
                                             xSavedAuth = XmlReader.Create(New IO.StringReader(SavedCardResponse.ToString()))
                                             Force = False
                                             SavedCardTransactionResultSeverity = ""
-                                            Exit For
 
                                         Else
 
