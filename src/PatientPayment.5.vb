@@ -361,8 +361,8 @@ Partial Public Class PatientPayment
                 sSql = "delete from  patient_deductibles where patient_id = " & _PatientId.ToString & " and payment_id = " & nPaymentId
                 dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSql)
 
-                ' Any exception in these steps is caught and discarded. Steps that ran before it
-                ' stay applied, and the caller is not told.
+                ' Any exception in these steps is passed on to the caller. Steps that ran before it
+                ' stay applied.
                 ReversePatientPayment(_PatientId, _PaymentId)
 
                 'Membership
@@ -376,7 +376,7 @@ Partial Public Class PatientPayment
                 ' Inventory is reversed last, after the membership visits.
                 ReversePaymentInventory(_PaymentId)
             Catch ex As Exception
-
+                Throw
             End Try
 
         End If
