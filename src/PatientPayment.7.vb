@@ -20,7 +20,7 @@ Partial Public Class PatientPayment : Inherits melralin.solutions.swfrmStandardS
         End If
         ' Runs at least once when payment and total due are both zero, so a zero-balance bill is
         ' still marked Paid (0 >= 0) and the next bill is created. After that the loop only
-        ' continues while payment remains.
+        ' continues while payment remains and the last bill read had a positive balance.
         While dblTotalPayment > 0 Or bCreateZeroNextBill
             sSQL = "select amt_due, amt_due_next, amt_paid from patient_membership_bill WHERE patient_membership_id = " & patientMembershipId.ToString & " and patient_membership_bill_id = " & membershipBillId.ToString & " "
             Dim dr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sSQL)
@@ -50,6 +50,7 @@ Partial Public Class PatientPayment : Inherits melralin.solutions.swfrmStandardS
             ' Payment 60 on a balance of 100 adds 60 to amt_paid and ends the loop.
             dblTotalPayment = dblTotalPayment - dblMembershipBalance
             bCreateZeroNextBill = False
+            If dblMembershipBalance <= 0 Then Exit While
         End While
 
     End Sub
