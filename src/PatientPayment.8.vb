@@ -382,12 +382,12 @@ Partial Public Class PatientPayment
                 End If
                 If row("colDescription") = PlanDiscount Then
                     ' The discount row is set to the amount due above plan_fee. When the amount
-                    ' due is below the fee, the expression reduces to plan_fee. Example: a due of
-                    ' 120 with a fee of 100 gives 20, and a due of 80 gives 100.
+                    ' due is below the fee, the discount is the amount due. Example: a due of
+                    ' 120 with a fee of 100 gives 20, and a due of 80 gives 80.
                     If txtTotalDue.Value >= plan_fee Then
                         row("colAmount") = txtTotalDue.Value - plan_fee
                     Else
-                        row("colAmount") = plan_fee - txtTotalDue.Value + txtTotalDue.Value
+                        row("colAmount") = txtTotalDue.Value
                     End If
                 End If
             End If
@@ -409,7 +409,7 @@ Partial Public Class PatientPayment
 
         ' When the past-due balance is already inside the total due, it is not added a second
         ' time.
-        If gIncludePastDueInTotalDue And PatientBal > 0 Then
+        If gIncludePastDueInTotalDue And PatientBal > 0 And Not RefundRowExists() Then
             decPatientBalance = txtTotalDue.Value - decPaymentTotal
         Else
             decPatientBalance = PatientBal + txtTotalDue.Value - decPaymentTotal
