@@ -208,13 +208,13 @@ Public Class PatientProcedureSignatures
     Private Sub Signature_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If melralin.solutions.globals.swglobals.gCaptureSignatureOnScreen = True Then
             If melralin.solutions.globals.swglobals.gRunningOnTabletPC = True Then
-                If Me.ipMisc1.Ink.Strokes.Count <= 0 Then
+                If Not bSaved Then
                     If MessageBox.Show("Are you sure you wish to close this window? The Patient Signature has not been saved yet.", "Validation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         e.Cancel = True
                     End If
                 End If
             Else
-                If Me.ipMisc1._inkOverlay.Ink.Strokes.Count <= 0 Then
+                If Not bSaved Then
                     If MessageBox.Show("Are you sure you wish to close this window? The Patient Signature has not been saved yet.", "Validation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         e.Cancel = True
                     End If
@@ -244,7 +244,20 @@ Public Class PatientProcedureSignatures
             End If
             AxSigPlus1.ClearTablet()
             AxSigPlus1.TabletState = 0
+            ReleaseLCDBitmaps()
         End If
+    End Sub
+
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+
+    Private Sub ReleaseLCDBitmaps()
+        For Each h As IntPtr In New IntPtr() {sign, ok, clear, please}
+            If h <> IntPtr.Zero Then DeleteObject(h)
+        Next
+        sign = IntPtr.Zero
+        ok = IntPtr.Zero
+        clear = IntPtr.Zero
+        please = IntPtr.Zero
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
@@ -560,10 +573,12 @@ Public Class PatientProcedureSignatures
             AxSigPlus1.LCDWriteString(0, 2, 0, 0, 95, 5, 0, InstructionString1)
             AxSigPlus1.LCDWriteString(0, 2, 0, 13, 97, 5, 0, InstructionString2)
             AxSigPlus1.LCDWriteString(0, 2, 0, 38, 5, 5, 0, ListTitle)
-            For Each sData In aScreens(CurrentScreen)
-                AxSigPlus1.LCDWriteString(0, 2, iX, iY, 0, 0, 0, sData)
-                iY = iY + iPixelSize
-            Next
+            If CurrentScreen < aScreens.Count Then
+                For Each sData In aScreens(CurrentScreen)
+                    AxSigPlus1.LCDWriteString(0, 2, iX, iY, 0, 0, 0, sData)
+                    iY = iY + iPixelSize
+                Next
+            End If
             AxSigPlus1.LCDWriteString(0, 2, 279, 209, 5, 5, 0, "Next")
             If CurrentScreen > 0 Then
                 AxSigPlus1.LCDWriteString(0, 2, 10, 209, 5, 5, 0, "Back")
@@ -731,6 +746,10 @@ Public Class PatientProcedureSignatures
         ok = CompleteImage2.GetHbitmap 'gets bmp ready for loading onto LCD
         clear = CompleteImage3.GetHbitmap 'gets bmp ready for loading onto LCD
         please = LoadImage.GetHbitmap 'gets bmp ready for loading onto LCD
+        CompleteImage.Dispose()
+        CompleteImage2.Dispose()
+        CompleteImage3.Dispose()
+        LoadImage.Dispose()
 
         'call topaz function to get pad ready
         AxSigPlus1.TabletState = 1
