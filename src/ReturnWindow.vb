@@ -224,7 +224,7 @@ Public Class ReturnWindow
             If (row.Index > 0) Then
                 If Not (row("colAmount") = Nothing) Then
                     txtPayment1.Value = txtPayment1.Value - row("colAmount")
-                    txtOutstanding.Value = txtOutstanding.Value + txtPayment1.Value
+                    txtOutstanding.Value = txtOutstanding.Value - row("colAmount")
                 End If
             End If
         Next
@@ -364,7 +364,7 @@ Public Class ReturnWindow
                 ' CalculateTotals, which resets txtPayment1.
                 paymentAmount = txtPayment1.Value + fgPayments.Item(fgPayments.Row, "colAmount")
             End If
-            If fgPayments.Rows.Count = 1 Then
+            If fgPayments.Rows.Count = 2 Then
                 fgPayments.Item(1, 1) = ""
                 fgPayments.Item(1, 0) = ""
             Else
@@ -373,7 +373,7 @@ Public Class ReturnWindow
             CalculateTotals()
             txtPayment1.Value = paymentAmount
             If Not IsPrepaidRowsExists() Then
-                CalculateCurrentBalance(gnCurrentCaseId, currentCredit)
+                CalculateCurrentBalance(gnCurrentPatientId, currentCredit)
                 lblCurrentBalance.Text = "Credit: " & currentCredit.ToString("c")
             End If
         Else
@@ -432,7 +432,7 @@ Public Class ReturnWindow
         Dim StringValue As String
         Dim Description As String
 
-        fgBilledCodes.Rows.Add()
+        If fgBilledCodes.Rows.Count = 1 Then fgBilledCodes.Rows.Add()
 
         For Each row As C1.Win.C1FlexGrid.Row In fgPayments.Rows
             If Not (row("colAmount") = Nothing) And Not (row.Index = 0) Then
@@ -441,6 +441,12 @@ Public Class ReturnWindow
         Next
 
         For Each row As C1.Win.C1FlexGrid.Row In fgPayments.Rows
+            Sequence.Length = 0
+            ApprovalCode.Length = 0
+            TransactionId.Length = 0
+            Account.Length = 0
+            AccountType.Length = 0
+            ApprovedAmount.Length = 0
             If Not (row("colResult") = "SUCCESS") Then
                 If ((row("colDescription") = "Debit") And (gXChargeEnabled)) Then
                     'Amount
@@ -546,13 +552,20 @@ Public Class ReturnWindow
 
                                 End If
 
-
+                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
+                                xr.ReadToFollowing("RESULT")
+                                row("colResult") = Replace(xr.ReadElementContentAsString, vbCrLf, "")
+                                If Not (row("colResult") = "SUCCESS" Or row("colResult") = "SUCCESS ") Then
+                                    Force = False
+                                    Exit Function
+                                End If
                                 Result = "SUCCESS"
 
                                 'Approval Code
+                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
                                 xr.ReadToFollowing("APPROVALCODE")
                                 AuthStatus = xr.ReadElementContentAsString
-                                row("colApprovalCode") = xr.ReadElementContentAsString
+                                row("colApprovalCode") = AuthStatus
                                 row("colApprovalCode") = Replace(row("colApprovalCode"), vbCrLf, "")
 
                                 xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
@@ -561,7 +574,7 @@ Public Class ReturnWindow
                                 'XCTRANSACTIONID
                                 xr.ReadToFollowing("XCTRANSACTIONID")
                                 transaction_id = xr.ReadElementContentAsString
-                                row("colTransactionId") = xr.ReadElementContentAsString
+                                row("colTransactionId") = transaction_id
                                 row("colTransactionId") = Replace(row("colTransactionId"), vbCrLf, "")
 
                                 xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
@@ -589,9 +602,9 @@ Public Class ReturnWindow
                                 ' the dialog.
                                 Force = False
                                 Result = ""
-                                ' Exit For leaves the payment loop, so rows after this one are
-                                ' neither charged nor added to the cash and check totals.
-                                Exit For
+                                ' Continue For moves on to the next payment row, so this row is
+                                ' not added to the cash and check totals.
+                                Continue For
                             ElseIf Not Force = True Then
                                 Exit Function
                             End If
@@ -707,18 +720,26 @@ Public Class ReturnWindow
                                     XC_eXpressLink(Me.Handle, command, a3)
 
                                 End If
+                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
+                                xr.ReadToFollowing("RESULT")
+                                row("colResult") = Replace(xr.ReadElementContentAsString, vbCrLf, "")
+                                If Not (row("colResult") = "SUCCESS" Or row("colResult") = "SUCCESS ") Then
+                                    Force = False
+                                    Exit Function
+                                End If
                                 Result = "SUCCESS"
 
                                 'Approval Code
+                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
                                 xr.ReadToFollowing("APPROVALCODE")
                                 AuthStatus = xr.ReadElementContentAsString
-                                row("colApprovalCode") = xr.ReadElementContentAsString
+                                row("colApprovalCode") = AuthStatus
                                 row("colApprovalCode") = Replace(row("colApprovalCode"), vbCrLf, "")
                                 xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
                                 'XCTRANSACTIONID
                                 xr.ReadToFollowing("XCTRANSACTIONID")
                                 transaction_id = xr.ReadElementContentAsString
-                                row("colTransactionId") = xr.ReadElementContentAsString
+                                row("colTransactionId") = transaction_id
                                 row("colTransactionId") = Replace(row("colTransactionId"), vbCrLf, "")
 
                                 xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
@@ -742,7 +763,7 @@ Public Class ReturnWindow
                                 xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
                                 Force = False
                                 Result = ""
-                                Exit For
+                                Continue For
                             ElseIf Not Force = True Then
                                 Exit Function
                             End If
@@ -810,7 +831,9 @@ Public Class ReturnWindow
                 Exit Function
             End If
         End If
+        TransactionComplete = False
         SavePayment()
+        If Not TransactionComplete Then Exit Function
 
         For Each row As C1.Win.C1FlexGrid.Row In fgBilledCodes.Rows
             If fgBilledCodes(row.Index, "mark") = True Then
