@@ -28,6 +28,7 @@ Partial Public Class ScanCode
         If e.KeyChar = Chr(12) Or Asc(e.KeyChar) = 12 Or Asc(e.KeyChar) = 2 Then
             'When we get a tab from the scanner.
             bCapturingScan = True
+            ScannedNumber = ""
 
         End If
         If gSystemDebugLevel = 1 Then DebugString = DebugString & Asc(e.KeyChar).ToString & "^"
@@ -68,7 +69,7 @@ Partial Public Class ScanCode
     End Sub
     Private Sub btnShowCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowCode.Click
         MessageBox.Show("Complete Scan Ascii Charactes: " & DebugString)
-        MessageBox.Show("Complete Scan: " & ScannedNumber.Substring(1, (ScannedNumber.Length - 1)))
+        If ScannedNumber.Length > 0 Then MessageBox.Show("Complete Scan: " & ScannedNumber.Substring(1, (ScannedNumber.Length - 1)))
         Me.Close()
     End Sub
 
