@@ -218,6 +218,7 @@ Public Class ViewAppointments
                 ' appointment dated before today opens by id alone; today or later opens for
                 ' editing.
                 If newappt.Start.ToString("u").Substring(0, 10) < Now.ToString("u").Substring(0, 10) Then
+                    SchedulerGlobals.globals.gScheduler.DataStorage.AppointmentStorage.Appointments.Remove(newappt)
                     Dim apptView As New SchedulerShared.Appointments(CInt(fgAppointmentList.Item(fgAppointmentList.RowSel, 0)))
                     CenterWindowInTab(apptView)
                     apptView.Show()
