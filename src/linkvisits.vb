@@ -136,16 +136,16 @@ Public Class LinkVisits
     End Sub
 
     ''' <summary>
-    ''' Writes the link on both sides: first the appointment, then the visit. The two updates run as
-    ''' separate statements. An exception from either shows the message and is not rethrown.
+    ''' Writes the link on both sides: first the appointment, then the visit. The two updates run in
+    ''' one transaction. An exception from either shows the message and is not rethrown.
     ''' </summary>
     Private Sub LinkVisitUpdate(ByVal visitId As Integer)
         Try
             Dim sSQL As String
-            sSQL = "Update appointments set visit_id =" & visitId.ToString & " where appointment_id=" & _AppointmentId.ToString
-            dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL)
-
-            sSQL = "Update visits set appointment_id =" & _AppointmentId.ToString & " where visit_id=" & visitId.ToString
+            sSQL = "SET XACT_ABORT ON; BEGIN TRANSACTION; " & _
+                   "Update appointments set visit_id =" & visitId.ToString & " where appointment_id=" & _AppointmentId.ToString & "; " & _
+                   "Update visits set appointment_id =" & _AppointmentId.ToString & " where visit_id=" & visitId.ToString & "; " & _
+                   "COMMIT TRANSACTION;"
             dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sSQL)
         Catch ex As Exception
             MessageBox.Show("Error... There was a problem with linking the visit. Code 543")
