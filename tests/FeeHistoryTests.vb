@@ -157,6 +157,9 @@ Public Class FeeHistoryTests
         SelectLine(f, nPayment)
         Dim rw As ReturnWindow = Opened(Of ReturnWindow)(Sub() Menu(f, "miReturnItem").PerformClick())
         Grid(rw, "fgBilledCodes")(1, "mark") = True
+        Grid(rw, "fgPayments")(1, 1) = 5D
+        Assert.Contains("You must enter a payment method.", Answering(Sub() Press(rw, "swButtonSave")))
+        Assert.True(IsDBNull(Value("SELECT returned FROM patient_payment_detail WHERE payment_id = @p0 AND cpt_code_id <> 0", nPayment)))
         Grid(rw, "fgPayments")(1, 0) = "Cash"
         Grid(rw, "fgPayments")(1, 1) = -20D
         Answering(Sub() Press(rw, "swButtonSave"))

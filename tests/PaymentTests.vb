@@ -102,6 +102,31 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub TwoCardLinesAreEachCharged()
+        swglobals.gXChargeEnabled = True
+        XC_StandInApprove(1)
+        Try
+            Using f As New PatientPayment(nPatientId, 1, 1, 0, 0, False, False)
+                f.Show()
+                AddCharge(f)
+                Edit(f, "fgPayments", 1, 0, "Credit")
+                Edit(f, "fgPayments", 1, 1, 20D)
+                Edit(f, "fgPayments", 2, 0, "Credit")
+                Edit(f, "fgPayments", 2, 1, 30D)
+                WhileDialogs(Sub() f.SaveForm())
+                Assert.Empty(aShown)
+            End Using
+        Finally
+            XC_StandInApprove(0)
+            swglobals.gXChargeEnabled = False
+        End Try
+        Dim aRows As List(Of Object()) = Rows("SELECT b.amt, b.transaction_id FROM patient_payment a, patient_payment_detail b " &
+                                              "WHERE a.payment_id = b.payment_id AND a.patient_id = @p0 AND b.cpt_code_id = 0 ORDER BY b.amt", nPatientId)
+        Assert.Equal({20D, 30D}, aRows.Select(Function(r) CDec(r(0))))
+        Assert.Equal(2, aRows.Select(Function(r) CLng(r(1))).Distinct.Count)
+    End Sub
+
+    <Fact>
     Public Sub WalkInPaymentChangesToTheSearchedPatient()
         Dim nOtherId As Integer = swglobals.GetKey("patient", "patient_id")
         Exec("INSERT INTO patient (patient_id, first_name, last_name) VALUES (@p0, 'Wanda', 'Caseless' + CAST(@p0 AS VARCHAR(10)))", nOtherId)
