@@ -270,7 +270,6 @@ Partial Public Class PatientPayment
             bLoading = False
         End If
 
-        'Fixing defect 552
         If gEnableMultiOffice Then
             cmbOffice.SelectedValue = If(_CaseOfficeId > 0, _CaseOfficeId, gSystemOfficeId)
         Else

@@ -140,7 +140,6 @@ Partial Public Class PatientPayment
         End If
 
         If _EditingTransation Then
-            'this is a stupid hack see bug 237
             cmbFeeProfile.Enabled = False
 
             btnPrintReceipt.Enabled = False

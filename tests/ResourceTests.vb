@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports melralin.solutions.chirowrite.patient
 
-' The forms that read their .resx (issue 8) open, each grid has the columns its code addresses and
+' The forms that read their .resx open, each grid has the columns its code addresses and
 ' each button image is there. Expect: "Image", or the last column index the code uses followed by
 ' the column names it uses; "!" marks a check column whose header must stay empty, because the
 ' code compares that column with True on every row, the header row too.
