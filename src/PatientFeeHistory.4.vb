@@ -70,7 +70,6 @@ Partial Public Class PatientFeeHistory
                                     ' A total whose text contains "Patient" is never sent to the
                                     ' processor.
                                     If (Not rRow("total").ToString.Contains("Patient")) Then
-                                        Dim dAmount As Decimal = rRow("total")
                                         'Void or return
 
                                         ReverseTransaction(rRow("total"), gnEmployeeId.ToString, gnEmployeeId.ToString, rRow("TransactionId"), rRow("colDate"), rRow("Description"))
