@@ -20,7 +20,7 @@ Partial Public Class PatientPayment
     Public Overrides Function SaveComplete() As Boolean
         If cmbFeeProfile.Text <> "" Then
 
-            Dim todaysDate As String
+            Dim totalDue As String
 
             'COLLECT PAYMENT INFO
             Dim PaymentAmount As Decimal = 0
@@ -676,8 +676,8 @@ Partial Public Class PatientPayment
             Me.amountPaidCard = Nothing
             'Notify the user if the transaction did not satisfy the total payment amount owed.
             If IsXCClientRunning() = 0 And ApprovalFlag = "SUCCESS" Then
-                todaysDate = txtTotalDue.Text
-                todaysDate = Replace(todaysDate, "$", "")
+                totalDue = txtTotalDue.Text
+                totalDue = Replace(totalDue, "$", "")
             Else
                 Dim decTotalDue As Decimal = Nothing
                 ' An empty total due leaves decTotalDue at zero, so no prompt is shown. Text

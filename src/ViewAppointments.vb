@@ -238,16 +238,16 @@ Public Class ViewAppointments
     Private Sub pbRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbRemove.Click
         Dim bCantDeleteBecauseStatus As Boolean = False
 
-        Dim temp1, temp2, temp3, temp4, temp5, temp6, temp7, temp8 As New ArrayList
+        Dim aVisitType, aServiceType, aProviderName, aProviderId, aStartTime, aEndTime, aComments, aCaseId As New ArrayList
         aAppointmentId.Clear()
-        temp1.Clear()
-        temp2.Clear()
-        temp3.Clear()
-        temp4.Clear()
-        temp5.Clear()
-        temp6.Clear()
-        temp7.Clear()
-        temp8.Clear()
+        aVisitType.Clear()
+        aServiceType.Clear()
+        aProviderName.Clear()
+        aProviderId.Clear()
+        aStartTime.Clear()
+        aEndTime.Clear()
+        aComments.Clear()
+        aCaseId.Clear()
         ' Row 0 is the header row. Column 1 holds the selection check box and column 5 holds the
         ' status text written by Populate.
         For Each row As C1.Win.C1FlexGrid.Row In fgAppointmentList.Rows
@@ -256,14 +256,14 @@ Public Class ViewAppointments
                 ' "Missed" only for rows whose status is null and whose start is already past.
                 If row(5) = "" Or row(5) = "Missed" Then
                     aAppointmentId.Add(row(0))
-                    temp1.Add(row("VisitType"))
-                    temp2.Add(row("ServiceType"))
-                    temp3.Add(row("ProviderName"))
-                    temp4.Add(row("ProviderId"))
-                    temp5.Add(row("StartTime"))
-                    temp6.Add(row("EndTime"))
-                    temp7.Add(row("Comments"))
-                    temp8.Add(row("CaseId"))
+                    aVisitType.Add(row("VisitType"))
+                    aServiceType.Add(row("ServiceType"))
+                    aProviderName.Add(row("ProviderName"))
+                    aProviderId.Add(row("ProviderId"))
+                    aStartTime.Add(row("StartTime"))
+                    aEndTime.Add(row("EndTime"))
+                    aComments.Add(row("Comments"))
+                    aCaseId.Add(row("CaseId"))
                 Else
                     bCantDeleteBecauseStatus = True
                     MessageBox.Show("One or more selected appointments have a status. Appointments that have a status can not be removed.", "View Appointments Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -286,7 +286,7 @@ Public Class ViewAppointments
                 Dim sSql As String
                 Try
                     Dim i As Integer = 0
-                    ' temp1..temp8 are filled in the same order as aAppointmentId, so i picks out
+                    ' aVisitType..aCaseId are filled in the same order as aAppointmentId, so i picks out
                     ' the grid values of the appointment with id nApptId.
                     For Each nApptId As Integer In aAppointmentId
                         ' Each appointment is deleted and then unlinked from visits and
@@ -303,7 +303,7 @@ Public Class ViewAppointments
                             Dim bCanSync As Boolean
                             Dim sEmail As String = String.Empty
                             Dim numEmail As Integer
-                            numEmail = CInt(temp4(i))
+                            numEmail = CInt(aProviderId(i))
                             For Each sp As SchedulerGlobals.globals.SyncProvider In SchedulerGlobals.globals.gSyncProviders
                                 If sp.ProviderId = numEmail Then
                                     bCanSync = sp.bCanSync
@@ -318,15 +318,15 @@ Public Class ViewAppointments
                         End If
 
                         Dim sAuditDesc As String = "Appointment ID: " & nApptId.ToString & ", "
-                        sAuditDesc += "Visit Type: " + temp1(i) + ", "
-                        sAuditDesc += "Service Type: " + temp2(i) + ", "
-                        sAuditDesc += "Provider: " + temp3(i) + ", "
-                        sAuditDesc += "Start Time: " + temp5(i) + ", "
-                        sAuditDesc += "End Time: " + temp6(i) + ", "
-                        sAuditDesc += "Comments: " + temp7(i)
+                        sAuditDesc += "Visit Type: " + aVisitType(i) + ", "
+                        sAuditDesc += "Service Type: " + aServiceType(i) + ", "
+                        sAuditDesc += "Provider: " + aProviderName(i) + ", "
+                        sAuditDesc += "Start Time: " + aStartTime(i) + ", "
+                        sAuditDesc += "End Time: " + aEndTime(i) + ", "
+                        sAuditDesc += "Comments: " + aComments(i)
                         ' The case id comes from the grid row, so the audit record carries the
                         ' case shown when the row was loaded.
-                        AuditInsert(0, _PatientId, CInt(temp8(i)), 0, "", sAuditDesc, "appointments", "Deleted Appointment", "D")
+                        AuditInsert(0, _PatientId, CInt(aCaseId(i)), 0, "", sAuditDesc, "appointments", "Deleted Appointment", "D")
 
                         i += 1
                     Next
@@ -341,22 +341,22 @@ Public Class ViewAppointments
             End If
         End If
         aAppointmentId.Clear()
-        temp1.Clear()
-        temp1 = Nothing
-        temp2.Clear()
-        temp2 = Nothing
-        temp3.Clear()
-        temp3 = Nothing
-        temp4.Clear()
-        temp4 = Nothing
-        temp5.Clear()
-        temp5 = Nothing
-        temp6.Clear()
-        temp6 = Nothing
-        temp7.Clear()
-        temp7 = Nothing
-        temp8.Clear()
-        temp8 = Nothing
+        aVisitType.Clear()
+        aVisitType = Nothing
+        aServiceType.Clear()
+        aServiceType = Nothing
+        aProviderName.Clear()
+        aProviderName = Nothing
+        aProviderId.Clear()
+        aProviderId = Nothing
+        aStartTime.Clear()
+        aStartTime = Nothing
+        aEndTime.Clear()
+        aEndTime = Nothing
+        aComments.Clear()
+        aComments = Nothing
+        aCaseId.Clear()
+        aCaseId = Nothing
     End Sub
 
     Private Sub pbPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbPrint.Click
