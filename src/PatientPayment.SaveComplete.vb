@@ -199,9 +199,7 @@ Partial Public Class PatientPayment
                                         XC_eXpressLink(Me.Handle, localXMLFile, DebitResponse)
                                     End If
 
-                                    xDebitAuth = XmlReader.Create(New IO.StringReader(DebitResponse.ToString()))
-                                    xDebitAuth.ReadToFollowing("RESULT")
-                                    r.Item("colResult") = Replace(xDebitAuth.ReadElementContentAsString, vbCrLf, "")
+                                    r.Item("colResult") = Replace(swglobals.GetResult(DebitResponse.ToString()), vbCrLf, "")
                                     If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
                                         Force = False
                                         Exit Function
@@ -368,9 +366,7 @@ Partial Public Class PatientPayment
                                         XC_eXpressLink(Me.Handle, localXMLFile, CreditResponse)
                                     End If
 
-                                    xCreditAuth = XmlReader.Create(New IO.StringReader(CreditResponse.ToString()))
-                                    xCreditAuth.ReadToFollowing("RESULT")
-                                    r.Item("colResult") = Replace(xCreditAuth.ReadElementContentAsString, vbCrLf, "")
+                                    r.Item("colResult") = Replace(swglobals.GetResult(CreditResponse.ToString()), vbCrLf, "")
                                     If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
                                         Force = False
                                         Exit Function
@@ -572,9 +568,7 @@ Partial Public Class PatientPayment
                                                 XC_eXpressLink(Me.Handle, localXMLFile, SavedCardResponse)
                                             End If
 
-                                            xSavedAuth = XmlReader.Create(New IO.StringReader(SavedCardResponse.ToString()))
-                                            xSavedAuth.ReadToFollowing("RESULT")
-                                            r.Item("colResult") = Replace(xSavedAuth.ReadElementContentAsString, vbCrLf, "")
+                                            r.Item("colResult") = Replace(swglobals.GetResult(SavedCardResponse.ToString()), vbCrLf, "")
                                             If Not (r.Item("colResult") = "SUCCESS" Or r.Item("colResult") = "SUCCESS ") Then
                                                 Force = False
                                                 Exit Function

@@ -552,9 +552,7 @@ Public Class ReturnWindow
 
                                 End If
 
-                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
-                                xr.ReadToFollowing("RESULT")
-                                row("colResult") = Replace(xr.ReadElementContentAsString, vbCrLf, "")
+                                row("colResult") = Replace(GetResult(a3.ToString), vbCrLf, "")
                                 If Not (row("colResult") = "SUCCESS" Or row("colResult") = "SUCCESS ") Then
                                     Force = False
                                     Exit Function
@@ -720,9 +718,7 @@ Public Class ReturnWindow
                                     XC_eXpressLink(Me.Handle, command, a3)
 
                                 End If
-                                xr = Xml.XmlReader.Create(New IO.StringReader(a3.ToString))
-                                xr.ReadToFollowing("RESULT")
-                                row("colResult") = Replace(xr.ReadElementContentAsString, vbCrLf, "")
+                                row("colResult") = Replace(GetResult(a3.ToString), vbCrLf, "")
                                 If Not (row("colResult") = "SUCCESS" Or row("colResult") = "SUCCESS ") Then
                                     Force = False
                                     Exit Function
