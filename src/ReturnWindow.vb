@@ -432,8 +432,6 @@ Public Class ReturnWindow
         Dim StringValue As String
         Dim Description As String
 
-        If fgBilledCodes.Rows.Count = 1 Then fgBilledCodes.Rows.Add()
-
         For Each row As C1.Win.C1FlexGrid.Row In fgPayments.Rows
             If Not (row("colAmount") = Nothing) And Not (row.Index = 0) Then
                 totalPayments += row("colAmount")
