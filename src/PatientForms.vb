@@ -714,16 +714,6 @@ Public Class PatientForms
     Dim SignatureLCDHeight As Short
     Dim bUsingLCDScreen As Boolean
 
-    <DllImport("gdi32.dll")> _
-    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
-    End Function
-
-    Private Sub ReleaseLCDBitmaps()
-        For Each h As IntPtr In New IntPtr() {sign, ok, clear, please}
-            If h <> IntPtr.Zero Then DeleteObject(h)
-        Next
-    End Sub
-
     Private Sub InitSignaturePad()
 
         ' The tablet is connected only long enough to read its model number and LCD size. A model
@@ -803,7 +793,7 @@ Public Class PatientForms
         ClearBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\CLEAR.bmp")
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
-        ReleaseLCDBitmaps()
+        DeleteHbitmaps(sign, ok, clear, please)
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button
         clear = ClearBMP.GetHbitmap() 'create Image of Clear Button
@@ -941,7 +931,7 @@ Public Class PatientForms
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
 
-        ReleaseLCDBitmaps()
+        DeleteHbitmaps(sign, ok, clear, please)
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button
         clear = ClearBMP.GetHbitmap() 'create Image of Clear Button
@@ -1059,7 +1049,7 @@ Public Class PatientForms
         ClearBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\CLEAR.bmp")
         PleaseBMP = New Bitmap(System.Windows.Forms.Application.StartupPath + "\please.bmp")
 
-        ReleaseLCDBitmaps()
+        DeleteHbitmaps(sign, ok, clear, please)
         sign = SigBMP.GetHbitmap() 'create Image of Signing Area
 
         ok = OkBMP.GetHbitmap() 'create Image of Ok Button

@@ -248,12 +248,8 @@ Public Class PatientProcedureSignatures
         End If
     End Sub
 
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
-
     Private Sub ReleaseLCDBitmaps()
-        For Each h As IntPtr In New IntPtr() {sign, ok, clear, please}
-            If h <> IntPtr.Zero Then DeleteObject(h)
-        Next
+        DeleteHbitmaps(sign, ok, clear, please)
         sign = IntPtr.Zero
         ok = IntPtr.Zero
         clear = IntPtr.Zero

@@ -276,6 +276,15 @@ Namespace Global.melralin.solutions.globals
             Return Strings.Replace(sText, sFind, sReplacement)
         End Function
 
+        Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+
+        ''' <summary>Frees the GDI bitmaps that Bitmap.GetHbitmap made for a signature pad's LCD; zero handles are skipped.</summary>
+        Public Sub DeleteHbitmaps(ByVal ParamArray aHandles As IntPtr())
+            For Each h As IntPtr In aHandles
+                If h <> IntPtr.Zero Then DeleteObject(h)
+            Next
+        End Sub
+
         Public Sub CenterMdiWindow(ByVal frm As Form)
             CenterWindowInTab(frm)
         End Sub
