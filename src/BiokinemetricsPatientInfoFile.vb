@@ -178,8 +178,9 @@ Public Class BiokinemetricsPatientInfoFile
 			patientFilePath = biokinemetricsImportPath & "\" & fileName
 			patientFolderPath = biokinemetricsImportPath & "\" & patient_id.ToString
 
-			' A file named 112_a.jpg also contains 12_, so it is moved into folder 12 as well.
-			If fileName.Contains(patient_id.ToString + "_") Then
+			' Only names that start with the id and an underscore belong here: 112_a.jpg is not
+			' moved into folder 12.
+			If fileName.StartsWith(patient_id.ToString + "_") Then
 
 				If Not Directory.Exists(patientFolderPath) Then
 

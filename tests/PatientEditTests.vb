@@ -132,10 +132,12 @@ Public Class PatientEditTests
         Dim n As Integer = NewPatient("Xrayin")
         Dim sFolder As String = TempFolder()
         File.WriteAllText(Path.Combine(sFolder, n & "_front.jpg"), "x")
+        File.WriteAllText(Path.Combine(sFolder, "1" & n & "_side.jpg"), "x")       ' another patient's image
         XRaySettings("", sFolder)
         Dim f As PatientEdit = Open(n)
         Assert.Equal({"Finished importing."}, Answering(Sub() Press(f, "SwButtonGeneric1"), DialogResult.OK))
         Assert.True(File.Exists(Path.Combine(sFolder, n.ToString, n & "_front.jpg")))
+        Assert.True(File.Exists(Path.Combine(sFolder, "1" & n & "_side.jpg")))
         Assert.EndsWith(n & "_front.jpg", sNullToEmpty(Value("SELECT image_path FROM patient_images WHERE patient_id = @p0 AND image_type_id = 2", n)))
         ' a second import files nothing twice
         Answering(Sub() Press(f, "SwButtonGeneric1"), DialogResult.OK)
