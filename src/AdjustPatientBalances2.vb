@@ -1542,8 +1542,7 @@ Public Class AdjustPatientBalances2
                     trans_amt = decNullToZero(dr2("trans_amt"))
                     payment_id = intNullToEmpty(dr("payment_id"))
                     detail_id = intNullToEmpty(dr("detail_id"))
-                    If cmbExtraAdjustment.Text = "1. Balances belong to Patient (extra adjustment was accidentally applied)" Or
-                       cmbExtraAdjustment.Text = "2. Adjustments were correct  (patient does not owe)" Then
+                    If cmbExtraAdjustment.Text = "1. Balances belong to Patient (extra adjustment was accidentally applied)" Then
 
                         sSQL = "update patient_payment_detail set ins_balance = ins_balance + " + trans_amt.ToString + ", adjust_writeoff = adjust_writeoff - " + trans_amt.ToString
                         sSQL += " where payment_id = " + payment_id.ToString + " and detail_id = " + detail_id.ToString

@@ -223,6 +223,39 @@ Public Class FeeHistoryTests
     End Sub
 
     <Fact>
+    Public Sub ANegativeInsuranceBalanceIsSettledAsTheExtraAdjustmentOptionSays()
+        Dim nPatient As Integer = NewPatient()
+        Dim nCode As Integer = NewCode(Nothing)
+        Exec("UPDATE cpt_codes SET file_to_insurance = 'Y' WHERE cpt_code_id = @p0", nCode)
+        Dim nIns As Integer = GetKey("insurance", "insurance_id")
+        Exec("INSERT INTO insurance (insurance_id, name) VALUES (@p0, 'Extra')", nIns)
+        Exec("UPDATE cases SET insurance_id = @p1, pay_type = 'Insurance' WHERE patient_id = @p0", nPatient, nIns)
+        Dim nPayment As Integer = NewPayment(nPatient, Today, 1, {nCode, 1, 100D})
+        Dim nCharge As Integer = DetailId(nPayment, True)
+        Dim nAdjust As Integer = 0
+        ' paid 80, patient owes 20, and an extra adjustment of 20 leaves the insurance at -20
+        For Each a As Object() In {New Object() {80D, "PrimInsPayment"}, New Object() {20D, "PatientResp"}, New Object() {20D, "PrimInsAdjust"}}
+            nAdjust = GetKey("insurance_payment_distribution", "insurance_payment_distrib_id")
+            Exec("INSERT INTO insurance_payment_distribution (insurance_payment_distrib_id, insurance_payment_id, payment_id, detail_id, distrib_dt, trans_amt, trans_code) VALUES (@p0, 1, @p1, @p2, @p3, @p4, @p5)",
+                 nAdjust, nPayment, nCharge, Today, a(0), a(1))
+        Next
+        Dim Settle = Sub(nOption As Integer)
+                         Dim ab2 As AdjustPatientBalances2 = Show(New AdjustPatientBalances2(nPatient, 1, 20D))
+                         Ctl(Of ComboBox)(ab2, "cmbOption").SelectedIndex = 0      ' recalculate
+                         Ctl(Of ComboBox)(ab2, "cmbExtraAdjustment").SelectedIndex = nOption
+                         Answering(Sub() Press(ab2, "swButtonSave"))
+                     End Sub
+        Dim Balances As Func(Of String) = Function() String.Join(",", {"pat_balance", "ins_balance"}.Select(
+            Function(c) decNullToZero(Value("SELECT " & c & " FROM patient_payment_detail WHERE detail_id = @p0", nCharge)).ToString("0")))
+        Settle(1)       ' the adjustments were right: the patient owes nothing
+        Assert.Equal("0,0", Balances())
+        Assert.Equal("PrimInsAdjust", Value("SELECT trans_code FROM insurance_payment_distribution WHERE insurance_payment_distrib_id = @p0", nAdjust))
+        Settle(0)       ' the extra adjustment was a mistake: it goes and the patient owes the 20
+        Assert.Equal("20,0", Balances())
+        Assert.Null(Value("SELECT trans_code FROM insurance_payment_distribution WHERE insurance_payment_distrib_id = @p0", nAdjust))
+    End Sub
+
+    <Fact>
     Public Sub QuickFixesMoveOrClearALinesBalances()
         Dim nPatient As Integer = NewPatient()
         Dim nPayment As Integer = NewPayment(nPatient, Today, 1, {NewCode(Nothing), 1, 50D})

@@ -60,9 +60,11 @@ Namespace Global.melralin.solutions.globals
         ''' <summary>
         ''' Deductible met on the case from dtFrom up to (not including) dtTo: deductibles taken on
         ''' payments, but not on nExcludePaymentId (the payment being edited), plus the deductibles
-        ''' met elsewhere (patient_external_deductibles).
+        ''' met elsewhere (patient_external_deductibles). A case with no deductible start date gives
+        ''' a window in year 1, which holds nothing and is no SQL date.
         ''' </summary>
         Public Function CalculateDeductible(ByVal nPatientId As Integer, ByVal nCaseId As Integer, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal nExcludePaymentId As Integer) As Decimal
+            If dtFrom = Nothing Then Return 0
             Dim decUsed As Decimal = decNullToZero(ReadValue(gDBConnection3, "SELECT SUM(deductible_amt) FROM patient_deductibles a WHERE patient_id = @patient_id AND case_id = @case_id " &
                 "AND transaction_date >= @from_dt AND transaction_date < @to_dt AND (payment_id IS NULL OR payment_id <> @payment_id) " &
                 "AND NOT EXISTS (SELECT * FROM patient_payment b WHERE b.payment_id = a.payment_id AND b.reversed = 'Y')",
