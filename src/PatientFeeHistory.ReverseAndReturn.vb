@@ -59,7 +59,8 @@ Partial Public Class PatientFeeHistory
                 If fgFeeHistory.Row > 0 Then
                     PaymentId = fgFeeHistory(fgFeeHistory.Row, "Payment_id").ToString
                     AppointmentId = fgFeeHistory(fgFeeHistory.Row, "appointmentid")
-                    'Lets go through and reverse the units for this payment if necessary
+                    ' The card lines go to the processor before anything is written, so a declined
+                    ' void or return leaves the transaction as it was.
                     For Each rRow In fgFeeHistory.Rows
                         If rRow("Payment_Id") = PaymentId Then
                             If gXChargeEnabled Then
@@ -72,13 +73,21 @@ Partial Public Class PatientFeeHistory
                                     If (Not rRow("total").ToString.Contains("Patient")) Then
                                         'Void or return
 
-                                        ReverseTransaction(rRow("total"), gnEmployeeId.ToString, gnEmployeeId.ToString, rRow("TransactionId"), rRow("colDate"), rRow("Description"))
+                                        If Not ReverseTransaction(rRow("total"), gnEmployeeId.ToString, gnEmployeeId.ToString, rRow("TransactionId"), rRow("colDate"), rRow("Description")) Then
+                                            MessageBox.Show("The card processor did not reverse the card payment, so the transaction was not reversed.")
+                                            Return
+                                        End If
 
                                     End If
 
 
                                 End If
                             End If
+                        End If
+                    Next
+                    'Lets go through and reverse the units for this payment if necessary
+                    For Each rRow In fgFeeHistory.Rows
+                        If rRow("Payment_Id") = PaymentId Then
                             ' The For Each also visits the fixed header row at index 0, so it is
                             ' skipped here.
                             If rRow.Index > 0 Then
@@ -178,23 +187,26 @@ Partial Public Class PatientFeeHistory
     End Sub
 
     ''' <summary>
-    ''' The user and password sent come from GetXChargeAccount.
+    ''' The user and password sent come from GetXChargeAccount. Returns whether the processor
+    ''' answered SUCCESS.
     ''' </summary>
-    Private Sub ReverseTransaction(ByVal amount As String, ByVal receipt As String, ByVal clerk As String, ByVal transactionID As String, ByVal dt As Date, ByVal description As String)
+    Private Function ReverseTransaction(ByVal amount As String, ByVal receipt As String, ByVal clerk As String, ByVal transactionID As String, ByVal dt As Date, ByVal description As String) As Boolean
 
         Dim input As String = ""
         ' A same-day charge is voided. An older charge, or any "Payment - DEBIT", is sent as a
         ' Return instead.
         If dt = Date.Today And Not description = "Payment - DEBIT" Then
-            input = "/TRANSACTIONTYPE:Void /LOCKTRANTYPE /AMOUNT:" & amount & " /LOCKAMOUNT /RECEIPT:" & receipt & " /LOCKRECEIPT /CLERK:" & clerk & " /LOCKCLERK /XCTRANSACTIONID:" & transactionID & " /LOCKXCTRANSACTIONID /STAYONTOP /SMARTAUTOPROCESS /AUTOCLOSE /HIDEMAINWINDOW /HIDEMAINMENU /SMALLWINDOW /TOOLBAREXITBUTTON /EXITWITHESCAPEKEY /USERID:" & xUserId & " /PASSWORD:" & XPassword
+            input = "/TRANSACTIONTYPE:Void /LOCKTRANTYPE /AMOUNT:" & amount & " /LOCKAMOUNT /RECEIPT:" & receipt & " /LOCKRECEIPT /CLERK:" & clerk & " /LOCKCLERK /XCTRANSACTIONID:" & transactionID & " /LOCKXCTRANSACTIONID /STAYONTOP /SMARTAUTOPROCESS /AUTOCLOSE /HIDEMAINWINDOW /HIDEMAINMENU /SMALLWINDOW /TOOLBAREXITBUTTON /EXITWITHESCAPEKEY /USERID:" & xUserId & " /PASSWORD:" & XPassword & " /XMLRESULTFILE"
             Dim Result As New System.Text.StringBuilder(2000)
             XC_eXpressLink(Me.Handle, input, Result)
+            Return GetResult(Result.ToString).Trim = "SUCCESS"
         Else
-            Dim input2 As String = "/TRANSACTIONTYPE:Return /LOCKTRANTYPE /AMOUNT:" & amount & " /LOCKAMOUNT /RECEIPT:" & receipt & " /LOCKRECEIPT /CLERK:" & clerk & " /LOCKCLERK /XCTRANSACTIONID:" & transactionID & " /LOCKXCTRANSACTIONID /STAYONTOP /SMARTAUTOPROCESS /AUTOCLOSE /HIDEMAINWINDOW /HIDEMAINMENU /SMALLWINDOW /TOOLBAREXITBUTTON /EXITWITHESCAPEKEY /USERID:" & xUserId & " /PASSWORD:" & XPassword
+            Dim input2 As String = "/TRANSACTIONTYPE:Return /LOCKTRANTYPE /AMOUNT:" & amount & " /LOCKAMOUNT /RECEIPT:" & receipt & " /LOCKRECEIPT /CLERK:" & clerk & " /LOCKCLERK /XCTRANSACTIONID:" & transactionID & " /LOCKXCTRANSACTIONID /STAYONTOP /SMARTAUTOPROCESS /AUTOCLOSE /HIDEMAINWINDOW /HIDEMAINMENU /SMALLWINDOW /TOOLBAREXITBUTTON /EXITWITHESCAPEKEY /USERID:" & xUserId & " /PASSWORD:" & XPassword & " /XMLRESULTFILE"
             Dim Result2 As New System.Text.StringBuilder(2000)
             XC_eXpressLink(Me.Handle, input2, Result2)
+            Return GetResult(Result2.ToString).Trim = "SUCCESS"
         End If
-    End Sub
+    End Function
     Private Sub ReverseTransactionDebit(ByVal amount As String, ByVal receipt As String, ByVal clerk As String, ByVal transactionID As String, ByVal dt As String)
 
     End Sub

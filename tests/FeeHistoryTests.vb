@@ -119,11 +119,20 @@ Public Class FeeHistoryTests
         Exec("UPDATE patient_payment SET appointment_id = @p0 WHERE payment_id = @p1", nAppt, nPayment)
         Dim f As PatientFeeHistory = Open(nPatient)
         Assert.Equal(0D, Amount(f, "txtTotalBalance"))
+        Ctl(Of CheckBox)(f, "cbReverseOrder").Checked = True        ' the item line comes before the card line
         SelectLine(f, nPayment)
         gXChargeEnabled = True          ' the card line goes to the card processor (the stand-in)
         Try
+            ' a declined void leaves the transaction as it was
+            Assert.Equal("The card processor did not reverse the card payment, so the transaction was not reversed.",
+                         Answering(Sub() Menu(f, "miReverseTransaction").PerformClick()).Last)
+            Assert.True(IsDBNull(Value("SELECT reversed FROM patient_payment WHERE payment_id = @p0", nPayment)))
+            Assert.Equal(5, CInt(Value("SELECT quantity FROM cpt_codes WHERE cpt_code_id = @p0", nItem)))
+            XC_StandInApprove(1)
+            SelectLine(f, nPayment)
             Assert.Equal(2, Answering(Sub() Menu(f, "miReverseTransaction").PerformClick()).Count)
         Finally
+            XC_StandInApprove(0)
             gXChargeEnabled = False
         End Try
         Assert.Equal("Y", Value("SELECT reversed FROM patient_payment WHERE payment_id = @p0", nPayment))
